@@ -155,7 +155,7 @@ Partial Class titles
         Me.LabelApp1.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Bold)
         Me.LabelApp1.Location = New System.Drawing.Point(28, 8)
         Me.LabelApp1.Name = "LabelApp1"
-        Me.LabelApp1.Size = New System.Drawing.Size(150, 12)
+        Me.LabelApp1.Size = New System.Drawing.Size(150, 13)
         Me.LabelApp1.Text = "this is a "
         '
         'PictureBox1
@@ -205,7 +205,7 @@ Partial Class titles
         Me.LabelApp2.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Bold)
         Me.LabelApp2.Location = New System.Drawing.Point(28, 10)
         Me.LabelApp2.Name = "LabelApp2"
-        Me.LabelApp2.Size = New System.Drawing.Size(150, 12)
+        Me.LabelApp2.Size = New System.Drawing.Size(150, 13)
         Me.LabelApp2.Text = "Label2"
         '
         'PictureBox2
@@ -255,7 +255,7 @@ Partial Class titles
         Me.LabelApp3.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Bold)
         Me.LabelApp3.Location = New System.Drawing.Point(28, 10)
         Me.LabelApp3.Name = "LabelApp3"
-        Me.LabelApp3.Size = New System.Drawing.Size(150, 12)
+        Me.LabelApp3.Size = New System.Drawing.Size(150, 13)
         Me.LabelApp3.Text = "Label3"
         '
         'PictureBox3
@@ -305,7 +305,7 @@ Partial Class titles
         Me.LabelApp4.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Bold)
         Me.LabelApp4.Location = New System.Drawing.Point(28, 11)
         Me.LabelApp4.Name = "LabelApp4"
-        Me.LabelApp4.Size = New System.Drawing.Size(150, 12)
+        Me.LabelApp4.Size = New System.Drawing.Size(150, 13)
         Me.LabelApp4.Text = "Label4"
         '
         'PictureBox4
@@ -367,7 +367,7 @@ Partial Class titles
         Me.LabelApp5.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Bold)
         Me.LabelApp5.Location = New System.Drawing.Point(28, 7)
         Me.LabelApp5.Name = "LabelApp5"
-        Me.LabelApp5.Size = New System.Drawing.Size(150, 12)
+        Me.LabelApp5.Size = New System.Drawing.Size(150, 13)
         Me.LabelApp5.Text = "Label5"
         '
         'PictureBox5
