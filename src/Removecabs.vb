@@ -49,10 +49,11 @@ Public Class Removecabs
             For arraycounter = 0 To filecounter - 1
                 Dim listtoadd As New ListViewItem
                 listtoadd.Text = cabfile(arraycounter)
-                ' Walks back from the last character to the last backslash, so "\Storage\App.cab"
-                ' is shown as "App.cab"; a path with no backslash is shown whole.
+                ' Walks back from the last character to the last directory separator (a backslash
+                ' on the device), so "\Storage\App.cab" is shown as "App.cab"; a path with no
+                ' separator is shown whole.
                 For searchcounter = listtoadd.Text.Length - 1 To 0 Step -1
-                    If listtoadd.Text.Substring(searchcounter).StartsWith("\") Then
+                    If listtoadd.Text.Substring(searchcounter).StartsWith(IO.Path.DirectorySeparatorChar) Then
                         listtoadd.Text = listtoadd.Text.Substring(searchcounter + 1)
                         Exit For
                     End If
