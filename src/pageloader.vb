@@ -5,7 +5,8 @@
 Public Class pageloader
     ''' <summary>
     ''' "Search" returns to searchcab, "Feeds" returns to options, and any other value, including
-    ''' Nothing, returns to titledisplay.
+    ''' Nothing, returns to titledisplay. Back clears it, so a caller that sets nothing returns to
+    ''' titledisplay.
     ''' </summary>
     Public optioncalled As String
     Private Sub MenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
@@ -24,6 +25,7 @@ Public Class pageloader
             WebBrowser1.Stop()
             Me.Hide()
         End If
+        optioncalled = Nothing
     End Sub
 
 End Class
