@@ -13,8 +13,8 @@ Public Class appcomments
     ''' because the designer placed the panel at 159.
     ''' </summary>
     Private Sub appcomments_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        WebBrowser1.Height = Me.Height
-        PanelComment.Left = CInt((Me.Width - PanelComment.Width) / 2)
+        WebBrowser1.Height = Me.ClientSize.Height
+        PanelComment.Left = CInt((Me.ClientSize.Width - PanelComment.Width) / 2)
         PanelComment.Top = 10
         TextBoxComment.Left = CInt((PanelComment.Width - TextBoxComment.Width) / 2)
         ButtonSubmit.Left = CInt((PanelComment.Width - ButtonSubmit.Width) / 2)

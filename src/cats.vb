@@ -8,8 +8,8 @@ Partial Public Class cats
     ''' set before its picture and label are centred inside it.
     ''' </summary>
     Private Sub cats_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        PanelMain.Width = Me.Width
-        PanelMain.Height = Me.Height
+        PanelMain.Width = Me.ClientSize.Width
+        PanelMain.Height = Me.ClientSize.Height
 
         PanelMain.Top = 0
         PanelMain.Left = 0
@@ -142,8 +142,8 @@ Partial Public Class cats
 
         ' LabelLoading is centred on the whole form. Its parent is the form itself rather than
         ' PanelMain, so it stays visible while PanelMain is hidden during a load.
-        LabelLoading.Left = (Me.Width - LabelLoading.Width) / 2
-        LabelLoading.Top = (Me.Height - LabelLoading.Height) / 2
+        LabelLoading.Left = (Me.ClientSize.Width - LabelLoading.Width) / 2
+        LabelLoading.Top = (Me.ClientSize.Height - LabelLoading.Height) / 2
         LabelLoading.Parent = Me
     End Sub
 

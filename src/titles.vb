@@ -29,22 +29,22 @@ Public Class titles
         WebBrowser1.Parent = Me
         WebBrowser1.Left = 0
         WebBrowser1.Top = 0
-        WebBrowser1.Width = Me.Width
+        WebBrowser1.Width = Me.ClientSize.Width
         ' The Double result is rounded on assignment to the Integer property. For example, a form
         ' height of 268 gives 38.28, so the strip is 38 high.
-        WebBrowser1.Height = Me.Height / 7
+        WebBrowser1.Height = Me.ClientSize.Height / 7
 
         ' The maximise button sits directly under the advert strip. ButtonMaxAD_Click keeps this
         ' relation when it resizes the strip.
         ButtonMaxAD.Parent = Me
         ButtonMaxAD.Left = 0
         ButtonMaxAD.Top = 0 + WebBrowser1.Height
-        ButtonMaxAD.Width = Me.Width
+        ButtonMaxAD.Width = Me.ClientSize.Width
 
-        PanelMain.Width = Me.Width
+        PanelMain.Width = Me.ClientSize.Width
         ' PanelMain takes all height left under the strip and button. With a 38-high strip and a
         ' 14-high button on a 268 form, that is 268 - 52 = 216.
-        PanelMain.Height = Me.Height - (WebBrowser1.Height + ButtonMaxAD.Height)
+        PanelMain.Height = Me.ClientSize.Height - (WebBrowser1.Height + ButtonMaxAD.Height)
         PanelMain.Top = 0 + WebBrowser1.Height + ButtonMaxAD.Height
         PanelMain.Left = 0
         Panel1.Width = PanelMain.Width
@@ -199,8 +199,8 @@ Public Class titles
 
         ' Centres the loading message on the whole form. The handlers show it in place of
         ' PanelMain during slow work.
-        LabelLoading.Left = (Me.Width - LabelLoading.Width) / 2
-        LabelLoading.Top = (Me.Height - LabelLoading.Height) / 2
+        LabelLoading.Left = (Me.ClientSize.Width - LabelLoading.Width) / 2
+        LabelLoading.Top = (Me.ClientSize.Height - LabelLoading.Height) / 2
 
     End Sub
 
@@ -1141,7 +1141,7 @@ Public Class titles
             TimerAds.Enabled = False
             ' The strip takes everything but the button's height, and the button moves to the
             ' bottom edge. PanelMain is left in place underneath.
-            WebBrowser1.Height = Me.Height - ButtonMaxAD.Height
+            WebBrowser1.Height = Me.ClientSize.Height - ButtonMaxAD.Height
             ButtonMaxAD.Top = 0 + WebBrowser1.Height
             ButtonMaxAD.Text = "Minimize AD"
             Me.Update()
@@ -1157,7 +1157,7 @@ Public Class titles
             TimerAds.Enabled = True
             ' Restores the same height the load handler gives the strip and moves the button back
             ' under it, so the layout again matches PanelMain's top.
-            WebBrowser1.Height = Me.Height / 7
+            WebBrowser1.Height = Me.ClientSize.Height / 7
             ButtonMaxAD.Top = 0 + WebBrowser1.Height
             ButtonMaxAD.Text = "Maximize AD"
             Me.Update()
