@@ -404,7 +404,7 @@ Partial Class titles
         Me.ButtonMaxAD.Font = New System.Drawing.Font("Tahoma", 8.0!, System.Drawing.FontStyle.Bold)
         Me.ButtonMaxAD.Location = New System.Drawing.Point(64, 50)
         Me.ButtonMaxAD.Name = "ButtonMaxAD"
-        Me.ButtonMaxAD.Size = New System.Drawing.Size(95, 14)
+        Me.ButtonMaxAD.Size = New System.Drawing.Size(95, 20)
         Me.ButtonMaxAD.TabIndex = 4
         Me.ButtonMaxAD.Text = "Maximize AD"
         '

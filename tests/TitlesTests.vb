@@ -142,7 +142,7 @@ Public Class TitlesTests
                 Dim strip As Integer = screen.WebBrowser1.Height
                 Tap(screen.ButtonMaxAD)
                 Assert.Equal("Minimize AD", screen.ButtonMaxAD.Text)
-                Assert.Equal(screen.Height - screen.ButtonMaxAD.Height, screen.WebBrowser1.Height)
+                Assert.Equal(screen.ClientSize.Height - screen.ButtonMaxAD.Height, screen.WebBrowser1.Height)
                 Assert.False(screen.MenuItem3.Enabled)
                 Assert.False(screen.TimerAds.Enabled)
                 Tap(screen.ButtonMaxAD)
