@@ -19,7 +19,7 @@ Public Class StandIns
 
     Public Sub New()
         dbfile = Path.Combine(Path.GetTempPath(), "brilevik-tests-" & Guid.NewGuid().ToString("N") & ".db")
-        database = Start("dotnet", """" & Root & "/stubs/TdsStandIn/bin/Debug/net10.0/TdsStandIn.dll"" """ & dbfile & """ """ & Root & "/src/cabxpress.sql""", 1433)
+        database = Start("dotnet", """" & Root & "/stubs/TdsStandIn/bin/Debug/net10.0/TdsStandIn.dll"" """ & dbfile & """", 1433)
         WebUp()
     End Sub
 
@@ -51,7 +51,7 @@ Friend Module Device
     End Property
 
     Sub Run(ByVal body As Action)
-        Sql("DELETE FROM Settings; DELETE FROM Cats; DELETE FROM MainApps; DELETE FROM AppComments; DELETE FROM Comments; DELETE FROM Brokenlink; " & File.ReadAllText(Path.Combine(Root, "tests/data.sql")))
+        Sql("DROP TABLE IF EXISTS Settings; DROP TABLE IF EXISTS Cats; DROP TABLE IF EXISTS MainApps; DROP TABLE IF EXISTS AppComments; DROP TABLE IF EXISTS Comments; DROP TABLE IF EXISTS Brokenlink; " & File.ReadAllText(Path.Combine(Root, "src/cabxpress.sql")) & File.ReadAllText(Path.Combine(Root, "tests/data.sql")))
         cabxpress = New SqlConnection
         SqlConnection.ClearAllPools()
         table_cats = New DataSet

@@ -59,6 +59,17 @@ Public Class TitlesTests
     End Sub
 
     <Fact>
+    Public Sub ADatabaseErrorIsShownAndTheAppsStayClosed()
+        Run(Sub()
+                Connect()
+                Sql("DROP TABLE MainApps")
+                Forms.cats.MenuItem4.PerformClick()
+                Assert.Contains("no such table: MainApps", Messages.Single())
+                Assert.False(Forms.titles.Visible)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AppsPageByFiveAndSayNoMoreAtEitherEnd()
         Run(Sub()
                 OpenGames()
