@@ -3,11 +3,11 @@
 # for the tests, fonts that fit the forms' labels (Liberation for Arial, Wine's Tahoma), and the
 # vendor's host names pointed at this machine, where the server stand-ins run.
 set -e
-if ! command -v mono >/dev/null || ! command -v Xvfb >/dev/null || [ ! -f /usr/share/wine/fonts/tahoma.ttf ] \
+if ! command -v mono >/dev/null || ! command -v Xvfb >/dev/null || ! command -v fc-list >/dev/null || [ ! -f /usr/share/wine/fonts/tahoma.ttf ] \
    || ! fc-list | grep -q LiberationSans; then
   export DEBIAN_FRONTEND=noninteractive
   apt-get update
-  apt-get install -y --no-install-recommends mono-complete xvfb xauth fonts-liberation fonts-wine
+  apt-get install -y --no-install-recommends mono-complete xvfb xauth fontconfig fonts-liberation fonts-wine
 fi
 if ! fc-match Tahoma | grep -q tahoma; then
   mkdir -p /usr/local/share/fonts
