@@ -138,19 +138,37 @@ Public Class DetailsTests
             End Sub)
     End Sub
 
+    ''' <summary>Taps a link of titledisplay: pageloader comes to the front, and Back returns.</summary>
+    Private Sub FollowAndComeBack(ByVal link As Control)
+        Tap(link)
+        Assert.True(Forms.pageloader.Visible)
+        Forms.pageloader.MenuItem1.PerformClick()
+        Assert.True(Forms.titledisplay.Visible)
+        Assert.False(Forms.pageloader.Visible)
+    End Sub
+
     <Fact>
-    Public Sub AppInfoAuthorAndDownloadOpenThePageLoaderAndBackReturns()
+    Public Sub AppInfoOpensThePageLoaderAndBackReturns()
         Run(Sub()
                 OpenGolf()
-                Dim screen As titledisplay = Forms.titledisplay
-                For Each link As Control In {CType(screen.PictureBox3, Control), screen.LinkLabelauthor, screen.PictureBox4}
-                    Tap(link)
-                    Assert.True(Forms.pageloader.Visible, link.Name)
-                    Forms.pageloader.MenuItem1.PerformClick()
-                    Assert.True(screen.Visible, link.Name)
-                    Assert.False(Forms.pageloader.Visible, link.Name)
-                Next
+                FollowAndComeBack(Forms.titledisplay.PictureBox3)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DownloadCountsTheDownload()
+        Run(Sub()
+                OpenGolf()
+                FollowAndComeBack(Forms.titledisplay.PictureBox4)
                 Assert.Equal(11, CInt(Golf("Downloads")))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AuthorOpensTheAuthorsPage()
+        Run(Sub()
+                OpenGolf()
+                FollowAndComeBack(Forms.titledisplay.LinkLabelauthor)
             End Sub)
     End Sub
 
