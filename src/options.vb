@@ -22,7 +22,7 @@ Public Class options
         fout.WriteLine(installid)
         fout.WriteLine(key)
         fout.Close()
-        MessageBox.Show("Your key has been stored, restart CabXpress to unlock Pro")
+        MessageBox.Show("Your key has been stored, it is checked at the next start")
     End Sub
 
     Private Sub ButtonSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSearch.Click
