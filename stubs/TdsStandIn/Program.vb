@@ -230,7 +230,7 @@ Module Program
                     Next
                     Using reader As SqliteDataReader = cmd.ExecuteReader()
                         If reader.FieldCount > 0 Then
-                            WriteRows(rw, reader)
+                            WriteRows(rw, reader, donetoken)
                         Else
                             Done(rw, donetoken, &H10, 0, reader.RecordsAffected)
                         End If
@@ -249,29 +249,34 @@ Module Program
         End If
     End Sub
 
-    ''' <summary>Column types follow the declared types: int, smallint, float, datetime, text.</summary>
-    Function ColumnType(ByVal declared As String) As Byte
+    ''' <summary>
+    ''' Column types and sizes follow the declared types: int (smallint 2, tinyint 1, bigint 8
+    ''' bytes), float, datetime, bit and text.
+    ''' </summary>
+    Function ColumnType(ByVal declared As String, ByRef size As Byte) As Byte
         declared = If(declared, "").ToLowerInvariant()
+        size = 8
         If declared.Contains("char") OrElse declared.Contains("text") Then Return &HE7
-        If declared.Contains("int") Then Return &H26
+        If declared.Contains("int") Then
+            size = If(declared = "smallint", CByte(2), If(declared = "tinyint", CByte(1), If(declared = "bigint", CByte(8), CByte(4))))
+            Return &H26
+        End If
         If declared.Contains("float") OrElse declared.Contains("real") OrElse declared.Contains("double") Then Return &H6D
         If declared.Contains("date") Then Return &H6F
+        size = 1
         If declared = "bit" Then Return &H68
         Return &HE7
     End Function
 
-    Sub WriteRows(ByVal w As BinaryWriter, ByVal reader As SqliteDataReader)
+    Sub WriteRows(ByVal w As BinaryWriter, ByVal reader As SqliteDataReader, ByVal donetoken As Byte)
         Dim count As Integer = reader.FieldCount
         Dim types(count - 1) As Byte
         Dim sizes(count - 1) As Byte
-        Dim rows As New List(Of Object())
         Dim fetched As Boolean = reader.Read()
         w.Write(CByte(&H81))
         w.Write(CUShort(count))
         For i As Integer = 0 To count - 1
-            Dim declared As String = reader.GetDataTypeName(i).ToLowerInvariant()
-            types(i) = ColumnType(declared)
-            sizes(i) = If(declared = "smallint", 2, If(declared = "tinyint", 1, If(declared = "bigint", 8, If(types(i) = &H68, 1, If(types(i) = &H26, 4, 8)))))
+            types(i) = ColumnType(reader.GetDataTypeName(i), sizes(i))
             w.Write(0)
             w.Write(CUShort(1))
             w.Write(types(i))
@@ -318,7 +323,7 @@ Module Program
             rowcount += 1
             fetched = reader.Read()
         End While
-        Done(w, &HFD, &H10, &HC1, rowcount)
+        Done(w, donetoken, &H10, &HC1, rowcount)
     End Sub
 
     Sub Done(ByVal w As BinaryWriter, ByVal token As Byte, ByVal status As Integer, ByVal command As Integer, ByVal rows As Long)
