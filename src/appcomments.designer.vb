@@ -137,7 +137,7 @@ Partial Class appcomments
         '
         Me.ButtonSubmit.Location = New System.Drawing.Point(85, 92)
         Me.ButtonSubmit.Name = "ButtonSubmit"
-        Me.ButtonSubmit.Size = New System.Drawing.Size(57, 20)
+        Me.ButtonSubmit.Size = New System.Drawing.Size(57, 22)
         Me.ButtonSubmit.TabIndex = 1
         Me.ButtonSubmit.Text = "Submit"
         '

@@ -43,7 +43,7 @@ Public Class titles
 
         PanelMain.Width = Me.ClientSize.Width
         ' PanelMain takes all height left under the strip and button. With a 38-high strip and a
-        ' 14-high button on a 268 form, that is 268 - 52 = 216.
+        ' 20-high button on a 268 form, that is 268 - 58 = 210.
         PanelMain.Height = Me.ClientSize.Height - (WebBrowser1.Height + ButtonMaxAD.Height)
         PanelMain.Top = 0 + WebBrowser1.Height + ButtonMaxAD.Height
         PanelMain.Left = 0
@@ -63,8 +63,8 @@ Public Class titles
         Panel5.Width = PanelMain.Width
         Panel5.Parent = PanelMain
 
-        ' Height of each of the five rows. For example, 216 / 5 = 43.2 rounds to 43, so rows start
-        ' at 0, 43, 86, 129 and 172. Any leftover pixels stay at the bottom of PanelMain.
+        ' Height of each of the five rows. For example, 210 / 5 = 42, so rows start
+        ' at 0, 42, 84, 126 and 168. Any leftover pixels stay at the bottom of PanelMain.
         Dim cheight As Integer = PanelMain.Height / 5
         Panel1.Left = 0
         Panel1.Top = 0
