@@ -36,10 +36,17 @@ Partial Public Class cats
             dataaccess.table_apps.Tables(dataaccess.tablename).Clear()
         End If
         ' fill_apps reports success as a Boolean. On False, the slots are not filled and titles is
-        ' not opened, and only PanelMain.Left is set here.
+        ' not opened, and the panel, loading label and menus are put back as they were.
         If dataaccess.fill_apps(dataaccess.tablename) = False Then
             PanelMain.Left = 0
             PanelMain.Left = 0
+            PanelMain.Visible = True
+            LabelLoading.Visible = False
+            MenuItem1.Enabled = True
+            MenuItem2.Enabled = True
+            MenuItem3.Enabled = True
+            MenuItem4.Enabled = True
+            Me.Update()
         Else 'make the titles show
 
             ' p_apps is a row cursor that starts at 0. Each filled slot consumes the row at the

@@ -21,11 +21,18 @@ Partial Public Class cats
     If table_apps.Tables.Contains(tablename) = True Then
       table_apps.Tables.Item(tablename).Clear()
     End If
-    ' When fill_apps returns False the method leaves here, so the titles form is not shown and the
-    ' steps at the end never run, including re-enabling the menus and hiding the loading label.
+    ' When fill_apps returns False the method leaves here, so the titles form is not shown; the
+    ' panel, loading label and menus are put back first.
     If fill_apps(tablename) = False Then
       PanelMain.Left = 0
       PanelMain.Left = 0
+      PanelMain.Visible = True
+      LabelLoading.Visible = False
+      MenuItem1.Enabled = True
+      MenuItem2.Enabled = True
+      MenuItem3.Enabled = True
+      MenuItem4.Enabled = True
+      Me.Update()
       Exit Sub
     End If
     Me.Tag = ""
@@ -234,7 +241,7 @@ Partial Public Class cats
     ' the form's own Tag.
     titles.Tag = "TRUE"
 
-    ' Undoes the locking done at the start, but only on this path that reached the end.
+    ' Undoes the locking done at the start, as the failure path above does.
     LabelLoading.Visible = False
     PanelMain.Visible = True
     MenuItem1.Enabled = True

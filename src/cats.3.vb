@@ -32,11 +32,18 @@ Partial Public Class cats
         If table_apps.Tables.Contains(tablename) Then
             table_apps.Tables(tablename).Clear()
         End If
-        ' A False result skips all of the slot filling. Only the Else branch restores the panel,
-        ' hides the loading label and turns the menu back on.
+        ' A False result skips all of the slot filling. Both branches restore the panel, hide the
+        ' loading label and turn the menu back on.
         If fill_apps(tablename) = False Then
             PanelMain.Left = 0
             PanelMain.Left = 0
+            PanelMain.Visible = True
+            LabelLoading.Visible = False
+            MenuItem1.Enabled = True
+            MenuItem2.Enabled = True
+            MenuItem3.Enabled = True
+            MenuItem4.Enabled = True
+            Me.Update()
         Else
             Me.Tag = ""
             Dim ratingnow As Integer

@@ -7,7 +7,7 @@ Partial Public Class cats
     ''' </summary>
     Private Sub PictureBox5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox5.Click
         ' Disables the menus first so that no other command can start while the load runs; they
-        ' are enabled again at the end of the successful branch.
+        ' are enabled again at the end of either branch.
         Me.MenuItem1.Enabled = False
         Me.MenuItem2.Enabled = False
         Me.MenuItem3.Enabled = False
@@ -32,6 +32,13 @@ Partial Public Class cats
         If getapps = False Then
             Me.PanelMain.Left = 0
             Me.PanelMain.Left = 0
+            Me.PanelMain.Visible = True
+            LabelLoading.Visible = False
+            Me.MenuItem1.Enabled = True
+            Me.MenuItem2.Enabled = True
+            Me.MenuItem3.Enabled = True
+            Me.MenuItem4.Enabled = True
+            Me.Update()
         Else
             ' Clears this form's Tag on each successful load, before titles.Tag is set further
             ' down.

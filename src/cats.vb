@@ -180,10 +180,18 @@ Partial Public Class cats
             table_apps.Tables(tablename).Clear()
         End If
         Dim chk As Boolean = fill_apps(tablename)
-        ' If fill_apps returns False, the handler exits at once, before titles is filled or shown.
+        ' If fill_apps returns False, the handler puts the panel, loading label and menus back and
+        ' exits, before titles is filled or shown.
         If chk = False Then
             PanelMain.Left = 0
             PanelMain.Left = 0
+            PanelMain.Visible = True
+            LabelLoading.Visible = False
+            MenuItem1.Enabled = True
+            MenuItem2.Enabled = True
+            MenuItem3.Enabled = True
+            MenuItem4.Enabled = True
+            Me.Update()
             Exit Sub
         End If
 

@@ -66,6 +66,16 @@ Public Class TitlesTests
                 Forms.cats.MenuItem4.PerformClick()
                 Assert.Contains("no such table: MainApps", Messages.Single())
                 Assert.False(Forms.titles.Visible)
+                ' A category that fails to load leaves the categories usable.
+                Dim screen As cats = Forms.cats
+                For Each picture As PictureBox In {screen.PictureBox1, screen.PictureBox2, screen.PictureBox3, screen.PictureBox4, screen.PictureBox5, screen.PictureBox6}
+                    Tap(picture)
+                    Assert.True(screen.PanelMain.Visible)
+                    Assert.False(screen.LabelLoading.Visible)
+                    Assert.True(screen.MenuItem1.Enabled AndAlso screen.MenuItem2.Enabled AndAlso screen.MenuItem3.Enabled AndAlso screen.MenuItem4.Enabled)
+                Next
+                Assert.Equal(7, Messages.Count)
+                Assert.False(Forms.titles.Visible)
             End Sub)
     End Sub
 
