@@ -107,36 +107,36 @@ Partial Public Class cats
         PictureBox6.Top = (Panel6.Height - PictureBox6.Height) / 2
         PictureBox6.Parent = Panel6
 
-        ' Each category label sits 5 pixels in from the row's left edge (Panel.Left is 0 here). It
-        ' is centred vertically using its own current height.
+        ' Each category label sits 5 pixels in from the row's left edge (Panel.Left is 0 here) and
+        ' is 40 pixels narrower than the row. It is centred vertically using its own current height.
         Labelcat1.Left = Panel1.Left + 5
-        Labelcat1.Size.Width.Equals(Panel1.Width - 40)
+        Labelcat1.Width = Panel1.Width - 40
         Labelcat1.Top = (Panel1.Height - Labelcat1.Height) / 2
         Labelcat1.Parent = Panel1
 
         Labelcat2.Left = Panel2.Left + 5
-        Labelcat2.Size.Width.Equals(Panel2.Width - 40)
+        Labelcat2.Width = Panel2.Width - 40
         Labelcat2.Top = (Panel2.Height - Labelcat2.Height) / 2
         Labelcat2.Parent = Panel2
 
         Labelcat3.Left = Panel3.Left + 5
-        Labelcat3.Size.Width.Equals(Panel3.Width - 40)
+        Labelcat3.Width = Panel3.Width - 40
         Labelcat3.Top = (Panel3.Height - Labelcat3.Height) / 2
         Labelcat3.Parent = Panel3
 
         Labelcat4.Left = Panel4.Left + 5
-        Labelcat4.Size.Width.Equals(Panel4.Width - 40)
+        Labelcat4.Width = Panel4.Width - 40
         Labelcat4.Top = (Panel4.Height - Labelcat4.Height) / 2
         Labelcat4.Parent = Panel4
 
         Labelcat5.Left = Panel5.Left + 5
-        Labelcat5.Size.Width.Equals(Panel5.Width - 40)
+        Labelcat5.Width = Panel5.Width - 40
         Labelcat5.Top = (Panel5.Height - Labelcat5.Height) / 2
         Labelcat5.Parent = Panel5
 
 
         Labelcat6.Left = Panel6.Left + 5
-        Labelcat6.Size.Width.Equals(Panel6.Width - 40)
+        Labelcat6.Width = Panel6.Width - 40
         Labelcat6.Top = (Panel6.Height - Labelcat6.Height) / 2
         Labelcat6.Parent = Panel6
 
