@@ -31,13 +31,17 @@ Public Class startup
 
             MessageBox.Show("error : " & ex.Message & ", try again later")
             Dim errorimage2 As Bitmap = My.Resources.images.errorimage
-            LabelConnectStatus.Visible = True
+            LabelConnectStatus.Visible = False
             PictureBox2.Enabled = True
             Exit Sub
         End Try
         LabelConnectStatus.Text = "Connecting ....."
         Me.Update()
-        If Not open_cabxpress() Then Exit Sub
+        If Not open_cabxpress() Then
+            LabelConnectStatus.Visible = False
+            PictureBox2.Enabled = True
+            Exit Sub
+        End If
         logon_statement = "SELECT * FROM Settings"
         cmd = New SqlClient.SqlCommand
         cmd.CommandText = logon_statement
@@ -53,6 +57,7 @@ Public Class startup
         If dataR.Item("Status") <> "CAB2.0" Then
             MessageBox.Show(dataR.Item("Status"), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             Application.Exit()
+            Exit Sub
         End If
         dataR.Close()
         logon_statement = "UPDATE Settings SET Loggedon='" & timeoutrequest.ToString & "'"

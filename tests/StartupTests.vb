@@ -74,6 +74,21 @@ Public Class StartupTests
     End Sub
 
     <Fact>
+    Public Sub ConnectWithoutTheDatabaseCanBeTriedAgain()
+        Run(Sub()
+                database.Kill()
+                database.WaitForExit()
+                Try
+                    Connect()
+                Finally
+                    database = Start("dotnet", database.StartInfo.Arguments, 1433)
+                End Try
+                Assert.True(Forms.startup.PictureBox2.Enabled)
+                Assert.False(Forms.startup.LabelConnectStatus.Visible)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ConnectWithAnotherStatusShowsItAndExits()
         Run(Sub()
                 Sql("UPDATE Settings SET Status='Closed for repairs'")
