@@ -144,10 +144,13 @@ Module dataaccess
         Dim request As System.Net.HttpWebRequest = DirectCast(System.Net.WebRequest.Create(imagelink), System.Net.HttpWebRequest)
         request.Timeout = 5000
         Try
-            Dim response As System.Net.HttpWebResponse = DirectCast(request.GetResponse(), System.Net.HttpWebResponse)
-            Dim myImageBackBit As New Bitmap(response.GetResponseStream())
-            response.Close()
-            Return myImageBackBit
+            ' The picture is copied out of the response's stream, which a Bitmap built on it needs
+            ' open, and the response is closed on every path.
+            Using response As System.Net.HttpWebResponse = DirectCast(request.GetResponse(), System.Net.HttpWebResponse)
+                Using myImageBackBit As New Bitmap(response.GetResponseStream())
+                    Return New Bitmap(myImageBackBit)
+                End Using
+            End Using
         Catch ex As System.Net.WebException
             ' Only a WebException falls back to the bundled error image; other failures, such as
             ' an undecodable stream, reach the caller.
