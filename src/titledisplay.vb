@@ -144,7 +144,7 @@ Public Class titledisplay
         End Try
         x = CStr(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(rowno).Item("Cablink"))
         If x.Substring(0, 1) = "h" Or x.Substring(0, 1) = "w" Then
-            pageloader.WebBrowser1.Url = New Uri(CStr(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(rowno).Item("Cablink")))
+            pageloader.WebBrowser1.Url = New UriBuilder(CStr(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(rowno).Item("Cablink"))).Uri
         Else
             pageloader.WebBrowser1.Url = New Uri(CStr(dataaccess.urlhead + dataaccess.table_apps.Tables(dataaccess.tablename).Rows(rowno).Item("Cablink")))
         End If

@@ -161,6 +161,10 @@ Public Class DetailsTests
                 OpenGolf()
                 FollowAndComeBack(Forms.titledisplay.PictureBox4)
                 Assert.Equal(11, CInt(Golf("Downloads")))
+                ' Echo's link is a web address without its scheme.
+                Tap(Forms.titles.PictureBox3)
+                FollowAndComeBack(Forms.titledisplay.PictureBox4)
+                Assert.Equal(21, CInt(Sql("SELECT Downloads FROM MainApps WHERE Recno=5")))
             End Sub)
     End Sub
 
