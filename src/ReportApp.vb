@@ -26,8 +26,8 @@ Public Class ReportApp
         cm.Parameters.AddWithValue("@Author", dataaccess.table_apps.Tables(dataaccess.tablename).Rows(titledisplay.rowno)("Author")) 'using parameters to prevent SQL injection
         'Get what has been selected
         If CheckBox1.Checked Then
-            ' Labels are appended in box order, each later one with a leading ", ", so checking
-            ' only boxes 2 and 3 gives ", Incorrect License, App malicious".
+            ' Labels are appended in box order, each later one with a leading ", " that is
+            ' trimmed off below when box 1 is not checked.
             comments = comments + "Download not working"
         End If
         If CheckBox2.Checked Then
@@ -36,6 +36,7 @@ Public Class ReportApp
         If CheckBox3.Checked Then
             comments = comments + ", App malicious"
         End If
+        comments = comments.TrimStart(","c, " "c)
 
 
         ' An empty comment means no box was checked, so nothing is sent and the form stays open.
