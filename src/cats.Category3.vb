@@ -1,12 +1,5 @@
-Imports System.Data.OleDb
-Imports System.Data.SqlClient
-Imports System.Net.Mail
-Imports System.Drawing.Imaging
 Partial Public Class cats
     Inherits System.Windows.Forms.Form
-
-#Region " Windows Form Designer generated code "
-#End Region
 
 #Region "Categories"
     ''' <summary>
@@ -64,7 +57,7 @@ Partial Public Class cats
                 titles.LabelDownload1.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Downloads").ToString + " Downloads"
                 ' The picture location is urlhead followed by the row's Pic value, and the
                 ' returned image is shown in the slot.
-                titles.PictureBoxTitle1.Image() = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
+                titles.PictureBoxTitle1.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
                 ' Both columns go through CInt, so a value that can't be converted to an Integer
                 ' raises an error here.
                 ratingnow = CInt(table_apps.Tables(tablename).Rows(p_apps).Item("Rating"))
@@ -83,22 +76,22 @@ Partial Public Class cats
                 ' Picks one of six star images for rates 0 to 5. Any other rate matches no branch,
                 ' so the image already in the picture box stays.
                 If rate = 0 Then
-                    titles.PictureBoxrate1.Image() = My.Resources.images.nonelightblue
+                    titles.PictureBoxrate1.Image = My.Resources.images.nonelightblue
                 End If
                 If rate = 1 Then
-                    titles.PictureBoxrate1.Image() = My.Resources.images.onelightblue
+                    titles.PictureBoxrate1.Image = My.Resources.images.onelightblue
                 End If
                 If rate = 2 Then
-                    titles.PictureBoxrate1.Image() = My.Resources.images.twolightblue
+                    titles.PictureBoxrate1.Image = My.Resources.images.twolightblue
                 End If
                 If rate = 3 Then
-                    titles.PictureBoxrate1.Image() = My.Resources.images.threelightblue
+                    titles.PictureBoxrate1.Image = My.Resources.images.threelightblue
                 End If
                 If rate = 4 Then
-                    titles.PictureBoxrate1.Image() = My.Resources.images.fourlightblue
+                    titles.PictureBoxrate1.Image = My.Resources.images.fourlightblue
                 End If
                 If rate = 5 Then
-                    titles.PictureBoxrate1.Image() = My.Resources.images.fivelightblue
+                    titles.PictureBoxrate1.Image = My.Resources.images.fivelightblue
                 End If
                 ' Each slot is a group of five controls that are shown and hidden together.
                 titles.LabelApp1.Visible = True
@@ -124,7 +117,7 @@ Partial Public Class cats
                 titlearray(2) = p_apps
                 titles.LabelApp2.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Title") + " " + table_apps.Tables(tablename).Rows(p_apps).Item("Version")
                 titles.LabelDownload2.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Downloads").ToString + " Downloads"
-                titles.PictureBoxTitle2.Image() = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
+                titles.PictureBoxTitle2.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
                 ratingnow = CInt(table_apps.Tables(tablename).Rows(p_apps).Item("Rating"))
                 amnt = CInt(table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt"))
                 If ratingnow > 0 Then
@@ -135,22 +128,22 @@ Partial Public Class cats
                 ' Even-numbered slots use the cornflower star images and odd-numbered slots the
                 ' light blue ones, so the row colours alternate.
                 If rate = 0 Then
-                    titles.PictureBoxrate2.Image() = My.Resources.images.nonecornflower
+                    titles.PictureBoxrate2.Image = My.Resources.images.nonecornflower
                 End If
                 If rate = 1 Then
-                    titles.PictureBoxrate2.Image() = My.Resources.images.onecornflower
+                    titles.PictureBoxrate2.Image = My.Resources.images.onecornflower
                 End If
                 If rate = 2 Then
-                    titles.PictureBoxrate2.Image() = My.Resources.images.twocornflower
+                    titles.PictureBoxrate2.Image = My.Resources.images.twocornflower
                 End If
                 If rate = 3 Then
-                    titles.PictureBoxrate2.Image() = My.Resources.images.threecornflower
+                    titles.PictureBoxrate2.Image = My.Resources.images.threecornflower
                 End If
                 If rate = 4 Then
-                    titles.PictureBoxrate2.Image() = My.Resources.images.fourcornflower
+                    titles.PictureBoxrate2.Image = My.Resources.images.fourcornflower
                 End If
                 If rate = 5 Then
-                    titles.PictureBoxrate2.Image() = My.Resources.images.fivecornflower
+                    titles.PictureBoxrate2.Image = My.Resources.images.fivecornflower
                 End If
                 titles.LabelApp2.Visible = True
                 titles.PictureBoxrate2.Visible = True
@@ -170,7 +163,7 @@ Partial Public Class cats
                 titlearray(3) = p_apps
                 titles.LabelApp3.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Title") + " " + table_apps.Tables(tablename).Rows(p_apps).Item("Version")
                 titles.LabelDownload3.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Downloads").ToString + " Downloads"
-                titles.PictureBoxTitle3.Image() = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
+                titles.PictureBoxTitle3.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
                 ratingnow = CInt(table_apps.Tables(tablename).Rows(p_apps).Item("Rating"))
                 amnt = CInt(table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt"))
                 If ratingnow > 0 Then
@@ -179,22 +172,22 @@ Partial Public Class cats
                     rate = 0
                 End If
                 If rate = 0 Then
-                    titles.PictureBoxrate3.Image() = My.Resources.images.nonelightblue
+                    titles.PictureBoxrate3.Image = My.Resources.images.nonelightblue
                 End If
                 If rate = 1 Then
-                    titles.PictureBoxrate3.Image() = My.Resources.images.onelightblue
+                    titles.PictureBoxrate3.Image = My.Resources.images.onelightblue
                 End If
                 If rate = 2 Then
-                    titles.PictureBoxrate3.Image() = My.Resources.images.twolightblue
+                    titles.PictureBoxrate3.Image = My.Resources.images.twolightblue
                 End If
                 If rate = 3 Then
-                    titles.PictureBoxrate3.Image() = My.Resources.images.threelightblue
+                    titles.PictureBoxrate3.Image = My.Resources.images.threelightblue
                 End If
                 If rate = 4 Then
-                    titles.PictureBoxrate3.Image() = My.Resources.images.fourlightblue
+                    titles.PictureBoxrate3.Image = My.Resources.images.fourlightblue
                 End If
                 If rate = 5 Then
-                    titles.PictureBoxrate3.Image() = My.Resources.images.fivelightblue
+                    titles.PictureBoxrate3.Image = My.Resources.images.fivelightblue
                 End If
                 titles.LabelApp3.Visible = True
                 titles.PictureBoxrate3.Visible = True
@@ -214,7 +207,7 @@ Partial Public Class cats
                 titlearray(4) = p_apps
                 titles.LabelApp4.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Title") + " " + table_apps.Tables(tablename).Rows(p_apps).Item("Version")
                 titles.LabelDownload4.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Downloads").ToString + " Downloads"
-                titles.PictureBoxTitle4.Image() = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
+                titles.PictureBoxTitle4.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
                 ratingnow = CInt(table_apps.Tables(tablename).Rows(p_apps).Item("Rating"))
                 amnt = CInt(table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt"))
                 If ratingnow > 0 Then
@@ -223,22 +216,22 @@ Partial Public Class cats
                     rate = 0
                 End If
                 If rate = 0 Then
-                    titles.PictureBoxrate4.Image() = My.Resources.images.nonecornflower
+                    titles.PictureBoxrate4.Image = My.Resources.images.nonecornflower
                 End If
                 If rate = 1 Then
-                    titles.PictureBoxrate4.Image() = My.Resources.images.onecornflower
+                    titles.PictureBoxrate4.Image = My.Resources.images.onecornflower
                 End If
                 If rate = 2 Then
-                    titles.PictureBoxrate4.Image() = My.Resources.images.twocornflower
+                    titles.PictureBoxrate4.Image = My.Resources.images.twocornflower
                 End If
                 If rate = 3 Then
-                    titles.PictureBoxrate4.Image() = My.Resources.images.threecornflower
+                    titles.PictureBoxrate4.Image = My.Resources.images.threecornflower
                 End If
                 If rate = 4 Then
-                    titles.PictureBoxrate4.Image() = My.Resources.images.fourcornflower
+                    titles.PictureBoxrate4.Image = My.Resources.images.fourcornflower
                 End If
                 If rate = 5 Then
-                    titles.PictureBoxrate4.Image() = My.Resources.images.fivecornflower
+                    titles.PictureBoxrate4.Image = My.Resources.images.fivecornflower
                 End If
                 titles.LabelApp4.Visible = True
                 titles.PictureBoxrate4.Visible = True
@@ -260,7 +253,7 @@ Partial Public Class cats
                 titlearray(5) = p_apps
                 titles.LabelApp5.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Title") + " " + table_apps.Tables(tablename).Rows(p_apps).Item("Version")
                 titles.LabelDownload5.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Downloads").ToString + " Downloads"
-                titles.PictureBoxTitle5.Image() = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
+                titles.PictureBoxTitle5.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
 
                 ratingnow = CInt(table_apps.Tables(tablename).Rows(p_apps).Item("Rating"))
                 amnt = CInt(table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt"))
@@ -270,22 +263,22 @@ Partial Public Class cats
                     rate = 0
                 End If
                 If rate = 0 Then
-                    titles.PictureBoxrate5.Image() = My.Resources.images.nonelightblue
+                    titles.PictureBoxrate5.Image = My.Resources.images.nonelightblue
                 End If
                 If rate = 1 Then
-                    titles.PictureBoxrate5.Image() = My.Resources.images.onelightblue
+                    titles.PictureBoxrate5.Image = My.Resources.images.onelightblue
                 End If
                 If rate = 2 Then
-                    titles.PictureBoxrate5.Image() = My.Resources.images.twolightblue
+                    titles.PictureBoxrate5.Image = My.Resources.images.twolightblue
                 End If
                 If rate = 3 Then
-                    titles.PictureBoxrate5.Image() = My.Resources.images.threelightblue
+                    titles.PictureBoxrate5.Image = My.Resources.images.threelightblue
                 End If
                 If rate = 4 Then
-                    titles.PictureBoxrate5.Image() = My.Resources.images.fourlightblue
+                    titles.PictureBoxrate5.Image = My.Resources.images.fourlightblue
                 End If
                 If rate = 5 Then
-                    titles.PictureBoxrate5.Image() = My.Resources.images.fivelightblue
+                    titles.PictureBoxrate5.Image = My.Resources.images.fivelightblue
                 End If
                 titles.LabelApp5.Visible = True
                 titles.PictureBoxrate5.Visible = True
