@@ -40,8 +40,8 @@ Partial Public Class cats
     ' p_apps is the row cursor shared by all five slots. It starts at row 0 and moves on only when
     ' a slot is filled.
     p_apps = 0
-    Dim avgrate As Integer
-    Dim trating As Integer
+    Dim ratingcount As Integer
+    Dim ratinglevel As Integer
     ' Slot 1 is filled only if a row exists at the cursor. With zero rows, all five slots end up
     ' hidden.
     If table_apps.Tables.Item(tablename).Rows.Count > p_apps Then
@@ -52,26 +52,26 @@ Partial Public Class cats
       titles.LabelDownload1.Text = table_apps.Tables.Item(tablename).Rows(p_apps).Item("Downloads").ToString + " Downloads"
       ' The picture address is urlhead followed by the row's Pic value.
       titles.PictureBoxTitle1.Image = loadimage(urlhead + table_apps.Tables.Item(tablename).Rows(p_apps).Item("Pic"))
-      avgrate = CInt(table_apps.Tables.Item(tablename).Rows(p_apps).Item("Rating"))
+      ratingcount = CInt(table_apps.Tables.Item(tablename).Rows(p_apps).Item("Rating"))
       ' The number of the star picture is Ratingamnt divided by Rating, rounded by CInt. For
       ' example, Ratingamnt 14 and Rating 4 give 3.5, which rounds to 4. Ratingamnt 10 and Rating
       ' 4 give 2.5, which rounds to 2, because CInt rounds halves to the even number.
-      trating = CInt(table_apps.Tables.Item(tablename).Rows(p_apps).Item("Ratingamnt"))
+      ratinglevel = CInt(table_apps.Tables.Item(tablename).Rows(p_apps).Item("Ratingamnt"))
       ' Guards the division: a Rating of 0 or below shows the empty-star picture instead of
       ' dividing.
-      If avgrate > 0 Then
-        trating = CInt(trating / avgrate)
+      If ratingcount > 0 Then
+        ratinglevel = CInt(ratinglevel / ratingcount)
       Else
-        trating = 0
+        ratinglevel = 0
       End If
       ' Only quotients 0 through 5 match a picture. Any other value leaves PictureBoxrate1 with
       ' whatever image it already had.
-      If trating = 0 Then titles.PictureBoxrate1.Image = My.Resources.images.nonelightblue
-      If trating = 1 Then titles.PictureBoxrate1.Image = My.Resources.images.onelightblue
-      If trating = 2 Then titles.PictureBoxrate1.Image = My.Resources.images.twolightblue
-      If trating = 3 Then titles.PictureBoxrate1.Image = My.Resources.images.threelightblue
-      If trating = 4 Then titles.PictureBoxrate1.Image = My.Resources.images.fourlightblue
-      If trating = 5 Then titles.PictureBoxrate1.Image = My.Resources.images.fivelightblue
+      If ratinglevel = 0 Then titles.PictureBoxrate1.Image = My.Resources.images.nonelightblue
+      If ratinglevel = 1 Then titles.PictureBoxrate1.Image = My.Resources.images.onelightblue
+      If ratinglevel = 2 Then titles.PictureBoxrate1.Image = My.Resources.images.twolightblue
+      If ratinglevel = 3 Then titles.PictureBoxrate1.Image = My.Resources.images.threelightblue
+      If ratinglevel = 4 Then titles.PictureBoxrate1.Image = My.Resources.images.fourlightblue
+      If ratinglevel = 5 Then titles.PictureBoxrate1.Image = My.Resources.images.fivelightblue
 
       ' Makes the slot's controls visible again, since a load with fewer rows may have hidden
       ' them.
@@ -100,19 +100,19 @@ Partial Public Class cats
 
       titles.LabelDownload2.Text = table_apps.Tables.Item(tablename).Rows(p_apps).Item("Downloads").ToString + " Downloads"
       titles.PictureBoxTitle2.Image = loadimage(urlhead + table_apps.Tables.Item(tablename).Rows(p_apps).Item("Pic"))
-      avgrate = CInt(table_apps.Tables.Item(tablename).Rows(p_apps).Item("Rating"))
-      trating = CInt(table_apps.Tables.Item(tablename).Rows(p_apps).Item("Ratingamnt"))
-      If avgrate > 0 Then
-        trating = CInt(trating / avgrate)
+      ratingcount = CInt(table_apps.Tables.Item(tablename).Rows(p_apps).Item("Rating"))
+      ratinglevel = CInt(table_apps.Tables.Item(tablename).Rows(p_apps).Item("Ratingamnt"))
+      If ratingcount > 0 Then
+        ratinglevel = CInt(ratinglevel / ratingcount)
       Else
-        trating = 0
+        ratinglevel = 0
       End If
-      If trating = 0 Then titles.PictureBoxrate2.Image = My.Resources.images.nonecornflower
-      If trating = 1 Then titles.PictureBoxrate2.Image = My.Resources.images.onecornflower
-      If trating = 2 Then titles.PictureBoxrate2.Image = My.Resources.images.twocornflower
-      If trating = 3 Then titles.PictureBoxrate2.Image = My.Resources.images.threecornflower
-      If trating = 4 Then titles.PictureBoxrate2.Image = My.Resources.images.fourcornflower
-      If trating = 5 Then titles.PictureBoxrate2.Image = My.Resources.images.fivecornflower
+      If ratinglevel = 0 Then titles.PictureBoxrate2.Image = My.Resources.images.nonecornflower
+      If ratinglevel = 1 Then titles.PictureBoxrate2.Image = My.Resources.images.onecornflower
+      If ratinglevel = 2 Then titles.PictureBoxrate2.Image = My.Resources.images.twocornflower
+      If ratinglevel = 3 Then titles.PictureBoxrate2.Image = My.Resources.images.threecornflower
+      If ratinglevel = 4 Then titles.PictureBoxrate2.Image = My.Resources.images.fourcornflower
+      If ratinglevel = 5 Then titles.PictureBoxrate2.Image = My.Resources.images.fivecornflower
 
       titles.LabelApp2.Visible = True
       titles.PictureBoxrate2.Visible = True
@@ -135,19 +135,19 @@ Partial Public Class cats
 
       titles.LabelDownload3.Text = table_apps.Tables.Item(tablename).Rows(p_apps).Item("Downloads").ToString + " Downloads"
       titles.PictureBoxTitle3.Image = loadimage(urlhead + table_apps.Tables.Item(tablename).Rows(p_apps).Item("Pic"))
-      avgrate = CInt(table_apps.Tables.Item(tablename).Rows(p_apps).Item("Rating"))
-      trating = CInt(table_apps.Tables.Item(tablename).Rows(p_apps).Item("Ratingamnt"))
-      If avgrate > 0 Then
-        trating = CInt(trating / avgrate)
+      ratingcount = CInt(table_apps.Tables.Item(tablename).Rows(p_apps).Item("Rating"))
+      ratinglevel = CInt(table_apps.Tables.Item(tablename).Rows(p_apps).Item("Ratingamnt"))
+      If ratingcount > 0 Then
+        ratinglevel = CInt(ratinglevel / ratingcount)
       Else
-        trating = 0
+        ratinglevel = 0
       End If
-      If trating = 0 Then titles.PictureBoxrate3.Image = My.Resources.images.nonelightblue
-      If trating = 1 Then titles.PictureBoxrate3.Image = My.Resources.images.onelightblue
-      If trating = 2 Then titles.PictureBoxrate3.Image = My.Resources.images.twolightblue
-      If trating = 3 Then titles.PictureBoxrate3.Image = My.Resources.images.threelightblue
-      If trating = 4 Then titles.PictureBoxrate3.Image = My.Resources.images.fourlightblue
-      If trating = 5 Then titles.PictureBoxrate3.Image = My.Resources.images.fivelightblue
+      If ratinglevel = 0 Then titles.PictureBoxrate3.Image = My.Resources.images.nonelightblue
+      If ratinglevel = 1 Then titles.PictureBoxrate3.Image = My.Resources.images.onelightblue
+      If ratinglevel = 2 Then titles.PictureBoxrate3.Image = My.Resources.images.twolightblue
+      If ratinglevel = 3 Then titles.PictureBoxrate3.Image = My.Resources.images.threelightblue
+      If ratinglevel = 4 Then titles.PictureBoxrate3.Image = My.Resources.images.fourlightblue
+      If ratinglevel = 5 Then titles.PictureBoxrate3.Image = My.Resources.images.fivelightblue
 
       titles.LabelApp3.Visible = True
       titles.PictureBoxrate3.Visible = True
@@ -170,19 +170,19 @@ Partial Public Class cats
 
       titles.LabelDownload4.Text = table_apps.Tables.Item(tablename).Rows(p_apps).Item("Downloads").ToString + " Downloads"
       titles.PictureBoxTitle4.Image = loadimage(urlhead + table_apps.Tables.Item(tablename).Rows(p_apps).Item("Pic"))
-      avgrate = CInt(table_apps.Tables.Item(tablename).Rows(p_apps).Item("Rating"))
-      trating = CInt(table_apps.Tables.Item(tablename).Rows(p_apps).Item("Ratingamnt"))
-      If avgrate > 0 Then
-        trating = CInt(trating / avgrate)
+      ratingcount = CInt(table_apps.Tables.Item(tablename).Rows(p_apps).Item("Rating"))
+      ratinglevel = CInt(table_apps.Tables.Item(tablename).Rows(p_apps).Item("Ratingamnt"))
+      If ratingcount > 0 Then
+        ratinglevel = CInt(ratinglevel / ratingcount)
       Else
-        trating = 0
+        ratinglevel = 0
       End If
-      If trating = 0 Then titles.PictureBoxrate4.Image = My.Resources.images.nonecornflower
-      If trating = 1 Then titles.PictureBoxrate4.Image = My.Resources.images.onecornflower
-      If trating = 2 Then titles.PictureBoxrate4.Image = My.Resources.images.twocornflower
-      If trating = 3 Then titles.PictureBoxrate4.Image = My.Resources.images.threecornflower
-      If trating = 4 Then titles.PictureBoxrate4.Image = My.Resources.images.fourcornflower
-      If trating = 5 Then titles.PictureBoxrate4.Image = My.Resources.images.fivecornflower
+      If ratinglevel = 0 Then titles.PictureBoxrate4.Image = My.Resources.images.nonecornflower
+      If ratinglevel = 1 Then titles.PictureBoxrate4.Image = My.Resources.images.onecornflower
+      If ratinglevel = 2 Then titles.PictureBoxrate4.Image = My.Resources.images.twocornflower
+      If ratinglevel = 3 Then titles.PictureBoxrate4.Image = My.Resources.images.threecornflower
+      If ratinglevel = 4 Then titles.PictureBoxrate4.Image = My.Resources.images.fourcornflower
+      If ratinglevel = 5 Then titles.PictureBoxrate4.Image = My.Resources.images.fivecornflower
 
       titles.LabelApp4.Visible = True
       titles.PictureBoxrate4.Visible = True
@@ -205,19 +205,19 @@ Partial Public Class cats
 
       titles.LabelDownload5.Text = table_apps.Tables.Item(tablename).Rows(p_apps).Item("Downloads").ToString + " Downloads"
       titles.PictureBoxTitle5.Image = loadimage(urlhead + table_apps.Tables.Item(tablename).Rows(p_apps).Item("Pic"))
-      avgrate = CInt(table_apps.Tables.Item(tablename).Rows(p_apps).Item("Rating"))
-      trating = CInt(table_apps.Tables.Item(tablename).Rows(p_apps).Item("Ratingamnt"))
-      If avgrate > 0 Then
-        trating = CInt(trating / avgrate)
+      ratingcount = CInt(table_apps.Tables.Item(tablename).Rows(p_apps).Item("Rating"))
+      ratinglevel = CInt(table_apps.Tables.Item(tablename).Rows(p_apps).Item("Ratingamnt"))
+      If ratingcount > 0 Then
+        ratinglevel = CInt(ratinglevel / ratingcount)
       Else
-        trating = 0
+        ratinglevel = 0
       End If
-      If trating = 0 Then titles.PictureBoxrate5.Image = My.Resources.images.nonelightblue
-      If trating = 1 Then titles.PictureBoxrate5.Image = My.Resources.images.onelightblue
-      If trating = 2 Then titles.PictureBoxrate5.Image = My.Resources.images.twolightblue
-      If trating = 3 Then titles.PictureBoxrate5.Image = My.Resources.images.threelightblue
-      If trating = 4 Then titles.PictureBoxrate5.Image = My.Resources.images.fourlightblue
-      If trating = 5 Then titles.PictureBoxrate5.Image = My.Resources.images.fivelightblue
+      If ratinglevel = 0 Then titles.PictureBoxrate5.Image = My.Resources.images.nonelightblue
+      If ratinglevel = 1 Then titles.PictureBoxrate5.Image = My.Resources.images.onelightblue
+      If ratinglevel = 2 Then titles.PictureBoxrate5.Image = My.Resources.images.twolightblue
+      If ratinglevel = 3 Then titles.PictureBoxrate5.Image = My.Resources.images.threelightblue
+      If ratinglevel = 4 Then titles.PictureBoxrate5.Image = My.Resources.images.fourlightblue
+      If ratinglevel = 5 Then titles.PictureBoxrate5.Image = My.Resources.images.fivelightblue
 
       titles.LabelApp5.Visible = True
       titles.PictureBoxrate5.Visible = True

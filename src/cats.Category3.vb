@@ -39,7 +39,7 @@ Partial Public Class cats
             Me.Update()
         Else
             Me.Tag = ""
-            Dim ratingnow As Integer
+            Dim ratingcount As Integer
             Dim amnt As Integer
             Dim rate As Integer
             ' p_apps is reset to the first row. Each filled slot adds one, so afterwards it equals
@@ -60,7 +60,7 @@ Partial Public Class cats
                 titles.PictureBoxTitle1.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
                 ' Both columns go through CInt, so a value that can't be converted to an Integer
                 ' raises an error here.
-                ratingnow = CInt(table_apps.Tables(tablename).Rows(p_apps).Item("Rating"))
+                ratingcount = CInt(table_apps.Tables(tablename).Rows(p_apps).Item("Rating"))
                 amnt = CInt(table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt"))
                 ' The "/" operator divides as Double, and assigning the result to the Integer rate
                 ' rounds it to the nearest whole number, with halves going to the even one. For
@@ -68,8 +68,8 @@ Partial Public Class cats
                 ' give 2.5, which becomes 2. A Rating of 0 or below skips the division and uses 0;
                 ' otherwise dividing by 0 would give Infinity, which can't be converted to an
                 ' Integer.
-                If ratingnow > 0 Then
-                    rate = amnt / ratingnow
+                If ratingcount > 0 Then
+                    rate = amnt / ratingcount
                 Else
                     rate = 0
                 End If
@@ -118,10 +118,10 @@ Partial Public Class cats
                 titles.LabelApp2.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Title") + " " + table_apps.Tables(tablename).Rows(p_apps).Item("Version")
                 titles.LabelDownload2.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Downloads").ToString + " Downloads"
                 titles.PictureBoxTitle2.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
-                ratingnow = CInt(table_apps.Tables(tablename).Rows(p_apps).Item("Rating"))
+                ratingcount = CInt(table_apps.Tables(tablename).Rows(p_apps).Item("Rating"))
                 amnt = CInt(table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt"))
-                If ratingnow > 0 Then
-                    rate = amnt / ratingnow
+                If ratingcount > 0 Then
+                    rate = amnt / ratingcount
                 Else
                     rate = 0
                 End If
@@ -164,10 +164,10 @@ Partial Public Class cats
                 titles.LabelApp3.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Title") + " " + table_apps.Tables(tablename).Rows(p_apps).Item("Version")
                 titles.LabelDownload3.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Downloads").ToString + " Downloads"
                 titles.PictureBoxTitle3.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
-                ratingnow = CInt(table_apps.Tables(tablename).Rows(p_apps).Item("Rating"))
+                ratingcount = CInt(table_apps.Tables(tablename).Rows(p_apps).Item("Rating"))
                 amnt = CInt(table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt"))
-                If ratingnow > 0 Then
-                    rate = amnt / ratingnow
+                If ratingcount > 0 Then
+                    rate = amnt / ratingcount
                 Else
                     rate = 0
                 End If
@@ -208,10 +208,10 @@ Partial Public Class cats
                 titles.LabelApp4.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Title") + " " + table_apps.Tables(tablename).Rows(p_apps).Item("Version")
                 titles.LabelDownload4.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Downloads").ToString + " Downloads"
                 titles.PictureBoxTitle4.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
-                ratingnow = CInt(table_apps.Tables(tablename).Rows(p_apps).Item("Rating"))
+                ratingcount = CInt(table_apps.Tables(tablename).Rows(p_apps).Item("Rating"))
                 amnt = CInt(table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt"))
-                If ratingnow > 0 Then
-                    rate = amnt / ratingnow
+                If ratingcount > 0 Then
+                    rate = amnt / ratingcount
                 Else
                     rate = 0
                 End If
@@ -255,10 +255,10 @@ Partial Public Class cats
                 titles.LabelDownload5.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Downloads").ToString + " Downloads"
                 titles.PictureBoxTitle5.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
 
-                ratingnow = CInt(table_apps.Tables(tablename).Rows(p_apps).Item("Rating"))
+                ratingcount = CInt(table_apps.Tables(tablename).Rows(p_apps).Item("Rating"))
                 amnt = CInt(table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt"))
-                If ratingnow > 0 Then
-                    rate = amnt / ratingnow
+                If ratingcount > 0 Then
+                    rate = amnt / ratingcount
                 Else
                     rate = 0
                 End If

@@ -57,7 +57,7 @@ Partial Public Class cats
             table_apps.Tables("New").Clear()
         End If
 
-        Dim rate As Integer
+        Dim ratingcount As Integer
         Dim ratingamnt As Integer
         ' Only rows whose Visible column is '1' are taken, newest subdate first, capped at ten;
         ' only the first five are ever displayed.
@@ -98,14 +98,14 @@ Partial Public Class cats
             titles.LabelDownload1.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Downloads").ToString & " Downloads"
             ' The icon is fetched through loadimage using the Pic column appended to urlhead.
             titles.PictureBoxTitle1.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
-            rate = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
+            ratingcount = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
             ratingamnt = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
             ' The star count is Ratingamnt divided by Rating, stored back into an Integer and
             ' therefore rounded. For example, 14 / 4 = 3.5 becomes 4, and 5 / 2 = 2.5 becomes 2
             ' under VB's round-half-to-even. A Rating of 0 or less gives 0 stars instead of
             ' dividing.
-            If rate > 0 Then
-                ratingamnt = ratingamnt / rate
+            If ratingcount > 0 Then
+                ratingamnt = ratingamnt / ratingcount
             Else
                 ratingamnt = 0
             End If
@@ -152,10 +152,10 @@ Partial Public Class cats
             titles.LabelApp2.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Title") + " " + table_apps.Tables(tablename).Rows(p_apps).Item("Version")
             titles.LabelDownload2.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Downloads").ToString & " Downloads"
             titles.PictureBoxTitle2.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
-            rate = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
+            ratingcount = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
             ratingamnt = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
-            If rate > 0 Then
-                ratingamnt = ratingamnt / rate
+            If ratingcount > 0 Then
+                ratingamnt = ratingamnt / ratingcount
             Else
                 ratingamnt = 0
             End If
@@ -196,10 +196,10 @@ Partial Public Class cats
             titles.LabelApp3.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Title") + " " + table_apps.Tables(tablename).Rows(p_apps).Item("Version")
             titles.LabelDownload3.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Downloads").ToString & " Downloads"
             titles.PictureBoxTitle3.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
-            rate = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
+            ratingcount = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
             ratingamnt = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
-            If rate > 0 Then
-                ratingamnt = ratingamnt / rate
+            If ratingcount > 0 Then
+                ratingamnt = ratingamnt / ratingcount
             Else
                 ratingamnt = 0
             End If
@@ -240,10 +240,10 @@ Partial Public Class cats
             titles.LabelApp4.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Title") + " " + table_apps.Tables(tablename).Rows(p_apps).Item("Version")
             titles.LabelDownload4.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Downloads").ToString & " Downloads"
             titles.PictureBoxTitle4.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
-            rate = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
+            ratingcount = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
             ratingamnt = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
-            If rate > 0 Then
-                ratingamnt = ratingamnt / rate
+            If ratingcount > 0 Then
+                ratingamnt = ratingamnt / ratingcount
             Else
                 ratingamnt = 0
             End If
@@ -287,10 +287,10 @@ Partial Public Class cats
             titles.LabelDownload5.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Downloads").ToString & " Downloads"
             titles.PictureBoxTitle5.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
 
-            rate = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
+            ratingcount = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
             ratingamnt = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
-            If rate > 0 Then
-                ratingamnt = ratingamnt / rate
+            If ratingcount > 0 Then
+                ratingamnt = ratingamnt / ratingcount
             Else
                 ratingamnt = 0
             End If

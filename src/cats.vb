@@ -206,7 +206,7 @@ Partial Public Class cats
         ' rows 0 to 2, p_apps ends at 3, and slots 4 and 5 are hidden. With zero rows, every slot
         ' is hidden.
         If table_apps.Tables(tablename).Rows.Count > p_apps Then
-            Dim rate As Integer
+            Dim ratingcount As Integer
             Dim ratingamnt As Integer
             ' titlearray(n) records which row index slot n is showing.
             titlearray(1) = p_apps
@@ -219,14 +219,14 @@ Partial Public Class cats
             ' value. This call is made once for each filled slot.
             titles.PictureBoxTitle1.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps)("Pic"))
 
-            rate = table_apps.Tables(tablename).Rows(p_apps)("Rating")
+            ratingcount = table_apps.Tables(tablename).Rows(p_apps)("Rating")
             ratingamnt = table_apps.Tables(tablename).Rows(p_apps)("Ratingamnt")
             ' Ratingamnt is divided by Rating to give a whole-star average, which is rounded to
             ' nearest (ties to even) when stored back into the Integer. For Ratingamnt 14 and
             ' Rating 4, 14 / 4 = 3.5 becomes 4. For 9 and 2, 4.5 also becomes 4. If Rating is zero
             ' or less, the division is skipped and the result is zero stars.
-            If rate > 0 Then
-                ratingamnt = (ratingamnt / rate)
+            If ratingcount > 0 Then
+                ratingamnt = (ratingamnt / ratingcount)
             Else
                 ratingamnt = 0
             End If
@@ -279,7 +279,7 @@ Partial Public Class cats
         ' Slot 2 follows the same steps as slot 1, using the row at p_apps. It is filled only if
         ' slot 1 used a row and another row remains.
         If table_apps.Tables(tablename).Rows.Count > p_apps Then
-            Dim rate As Integer
+            Dim ratingcount As Integer
             Dim ratingamnt As Integer
             titlearray(2) = p_apps
             titles.LabelApp2.Text = table_apps.Tables(tablename).Rows(p_apps)("Title") + " " + table_apps.Tables(tablename).Rows(p_apps)("Version")
@@ -287,10 +287,10 @@ Partial Public Class cats
 
             titles.PictureBoxTitle2.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps)("Pic"))
 
-            rate = table_apps.Tables(tablename).Rows(p_apps)("Rating")
+            ratingcount = table_apps.Tables(tablename).Rows(p_apps)("Rating")
             ratingamnt = table_apps.Tables(tablename).Rows(p_apps)("Ratingamnt")
-            If rate > 0 Then
-                ratingamnt = (ratingamnt / rate)
+            If ratingcount > 0 Then
+                ratingamnt = (ratingamnt / ratingcount)
             Else
                 ratingamnt = 0
             End If
@@ -336,7 +336,7 @@ Partial Public Class cats
         End If
         ' Slot 3 uses the lightblue images, like slot 1.
         If table_apps.Tables(tablename).Rows.Count > p_apps Then
-            Dim rate As Integer
+            Dim ratingcount As Integer
             Dim ratingamnt As Integer
             titlearray(3) = p_apps
             titles.LabelApp3.Text = table_apps.Tables(tablename).Rows(p_apps)("Title") + " " + table_apps.Tables(tablename).Rows(p_apps)("Version")
@@ -344,10 +344,10 @@ Partial Public Class cats
 
             titles.PictureBoxTitle3.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps)("Pic"))
 
-            rate = table_apps.Tables(tablename).Rows(p_apps)("Rating")
+            ratingcount = table_apps.Tables(tablename).Rows(p_apps)("Rating")
             ratingamnt = table_apps.Tables(tablename).Rows(p_apps)("Ratingamnt")
-            If rate > 0 Then
-                ratingamnt = (ratingamnt / rate)
+            If ratingcount > 0 Then
+                ratingamnt = (ratingamnt / ratingcount)
             Else
                 ratingamnt = 0
             End If
@@ -392,7 +392,7 @@ Partial Public Class cats
 
         ' Slot 4 uses the cornflower images, like slot 2.
         If table_apps.Tables(tablename).Rows.Count > p_apps Then
-            Dim rate As Integer
+            Dim ratingcount As Integer
             Dim ratingamnt As Integer
             titlearray(4) = p_apps
             titles.LabelApp4.Text = table_apps.Tables(tablename).Rows(p_apps)("Title") + " " + table_apps.Tables(tablename).Rows(p_apps)("Version")
@@ -401,10 +401,10 @@ Partial Public Class cats
             titles.PictureBoxTitle4.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps)("Pic"))
 
 
-            rate = table_apps.Tables(tablename).Rows(p_apps)("Rating")
+            ratingcount = table_apps.Tables(tablename).Rows(p_apps)("Rating")
             ratingamnt = table_apps.Tables(tablename).Rows(p_apps)("Ratingamnt")
-            If rate > 0 Then
-                ratingamnt = (ratingamnt / rate)
+            If ratingcount > 0 Then
+                ratingamnt = (ratingamnt / ratingcount)
             Else
                 ratingamnt = 0
             End If
@@ -452,7 +452,7 @@ Partial Public Class cats
         ' Slot 5 is the last one. Rows after the fifth are not shown by this handler, and p_apps
         ' is left pointing at the sixth row.
         If table_apps.Tables(tablename).Rows.Count > p_apps Then
-            Dim rate As Integer
+            Dim ratingcount As Integer
             Dim ratingamnt As Integer
             titlearray(5) = p_apps
             titles.LabelApp5.Text = table_apps.Tables(tablename).Rows(p_apps)("Title") + " " + table_apps.Tables(tablename).Rows(p_apps)("Version")
@@ -460,10 +460,10 @@ Partial Public Class cats
 
             titles.PictureBoxTitle5.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps)("Pic"))
 
-            rate = table_apps.Tables(tablename).Rows(p_apps)("Rating")
+            ratingcount = table_apps.Tables(tablename).Rows(p_apps)("Rating")
             ratingamnt = table_apps.Tables(tablename).Rows(p_apps)("Ratingamnt")
-            If rate > 0 Then
-                ratingamnt = (ratingamnt / rate)
+            If ratingcount > 0 Then
+                ratingamnt = (ratingamnt / ratingcount)
             Else
                 ratingamnt = 0
             End If

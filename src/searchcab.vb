@@ -100,8 +100,8 @@ Public Class searchcab
             Exit Sub
         End If
 
-        Dim apprate As Integer
-        Dim appratingnumber As Integer
+        Dim ratingcount As Integer
+        Dim ratinglevel As Integer
 
         ' p_apps is the row cursor. Each slot that gets filled moves it on by one, so slots 1 to 5
         ' take rows 0 to 4 in order. Rows past the fifth are not written here.
@@ -121,32 +121,32 @@ Public Class searchcab
             ' assigning it to the Integer rounds to the nearest whole number, with halves going to
             ' the even number. For example, 17/5 = 3.4 gives 3, 18/4 = 4.5 gives 4, and 22/4 = 5.5
             ' gives 6. A Rating of 0 gives 0 instead of dividing.
-            apprate = CInt(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Rating"))
-            appratingnumber = CInt(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Ratingamnt"))
-            If apprate > 0 Then
-                appratingnumber = appratingnumber / apprate
+            ratingcount = CInt(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Rating"))
+            ratinglevel = CInt(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Ratingamnt"))
+            If ratingcount > 0 Then
+                ratinglevel = ratinglevel / ratingcount
             Else
-                appratingnumber = 0
+                ratinglevel = 0
             End If
 
             ' Only the values 0 to 5 pick an image. Any other result matches none of these tests,
             ' so the picture box keeps the image it had before.
-            If appratingnumber = 0 Then
+            If ratinglevel = 0 Then
                 titles.PictureBoxrate1.Image = My.Resources.images.nonelightblue
             End If
-            If appratingnumber = 1 Then
+            If ratinglevel = 1 Then
                 titles.PictureBoxrate1.Image = My.Resources.images.onelightblue
             End If
-            If appratingnumber = 2 Then
+            If ratinglevel = 2 Then
                 titles.PictureBoxrate1.Image = My.Resources.images.twolightblue
             End If
-            If appratingnumber = 3 Then
+            If ratinglevel = 3 Then
                 titles.PictureBoxrate1.Image = My.Resources.images.threelightblue
             End If
-            If appratingnumber = 4 Then
+            If ratinglevel = 4 Then
                 titles.PictureBoxrate1.Image = My.Resources.images.fourlightblue
             End If
-            If appratingnumber = 5 Then
+            If ratinglevel = 5 Then
                 titles.PictureBoxrate1.Image = My.Resources.images.fivelightblue
             End If
             ' The slot's controls are made visible here because a shorter earlier search may have
@@ -174,31 +174,31 @@ Public Class searchcab
             titles.LabelApp2.Text = dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Title") + " " + dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Version")
             titles.LabelDownload2.Text = dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Downloads").ToString + " Downloads"
 
-            apprate = CInt(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Rating"))
-            appratingnumber = CInt(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Ratingamnt"))
-            If apprate > 0 Then
-                appratingnumber = appratingnumber / apprate
+            ratingcount = CInt(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Rating"))
+            ratinglevel = CInt(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Ratingamnt"))
+            If ratingcount > 0 Then
+                ratinglevel = ratinglevel / ratingcount
             Else
-                appratingnumber = 0
+                ratinglevel = 0
             End If
 
             ' Even slots use the cornflower images for the same 0 to 5 scale.
-            If appratingnumber = 0 Then
+            If ratinglevel = 0 Then
                 titles.PictureBoxrate2.Image = My.Resources.images.nonecornflower
             End If
-            If appratingnumber = 1 Then
+            If ratinglevel = 1 Then
                 titles.PictureBoxrate2.Image = My.Resources.images.onecornflower
             End If
-            If appratingnumber = 2 Then
+            If ratinglevel = 2 Then
                 titles.PictureBoxrate2.Image = My.Resources.images.twocornflower
             End If
-            If appratingnumber = 3 Then
+            If ratinglevel = 3 Then
                 titles.PictureBoxrate2.Image = My.Resources.images.threecornflower
             End If
-            If appratingnumber = 4 Then
+            If ratinglevel = 4 Then
                 titles.PictureBoxrate2.Image = My.Resources.images.fourcornflower
             End If
-            If appratingnumber = 5 Then
+            If ratinglevel = 5 Then
                 titles.PictureBoxrate2.Image = My.Resources.images.fivecornflower
             End If
             titles.LabelApp2.Visible = True
@@ -221,30 +221,30 @@ Public Class searchcab
             titles.LabelApp3.Text = dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Title") + " " + dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Version")
             titles.LabelDownload3.Text = dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Downloads").ToString + " Downloads"
 
-            apprate = CInt(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Rating"))
-            appratingnumber = CInt(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Ratingamnt"))
-            If apprate > 0 Then
-                appratingnumber = appratingnumber / apprate
+            ratingcount = CInt(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Rating"))
+            ratinglevel = CInt(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Ratingamnt"))
+            If ratingcount > 0 Then
+                ratinglevel = ratinglevel / ratingcount
             Else
-                appratingnumber = 0
+                ratinglevel = 0
             End If
 
-            If appratingnumber = 0 Then
+            If ratinglevel = 0 Then
                 titles.PictureBoxrate3.Image = My.Resources.images.nonelightblue
             End If
-            If appratingnumber = 1 Then
+            If ratinglevel = 1 Then
                 titles.PictureBoxrate3.Image = My.Resources.images.onelightblue
             End If
-            If appratingnumber = 2 Then
+            If ratinglevel = 2 Then
                 titles.PictureBoxrate3.Image = My.Resources.images.twolightblue
             End If
-            If appratingnumber = 3 Then
+            If ratinglevel = 3 Then
                 titles.PictureBoxrate3.Image = My.Resources.images.threelightblue
             End If
-            If appratingnumber = 4 Then
+            If ratinglevel = 4 Then
                 titles.PictureBoxrate3.Image = My.Resources.images.fourlightblue
             End If
-            If appratingnumber = 5 Then
+            If ratinglevel = 5 Then
                 titles.PictureBoxrate3.Image = My.Resources.images.fivelightblue
             End If
             titles.LabelApp3.Visible = True
@@ -268,30 +268,30 @@ Public Class searchcab
             titles.LabelApp4.Text = dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Title") + " " + dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Version")
             titles.LabelDownload4.Text = dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Downloads").ToString + " Downloads"
 
-            apprate = CInt(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Rating"))
-            appratingnumber = CInt(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Ratingamnt"))
-            If apprate > 0 Then
-                appratingnumber = appratingnumber / apprate
+            ratingcount = CInt(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Rating"))
+            ratinglevel = CInt(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Ratingamnt"))
+            If ratingcount > 0 Then
+                ratinglevel = ratinglevel / ratingcount
             Else
-                appratingnumber = 0
+                ratinglevel = 0
             End If
 
-            If appratingnumber = 0 Then
+            If ratinglevel = 0 Then
                 titles.PictureBoxrate4.Image = My.Resources.images.nonecornflower
             End If
-            If appratingnumber = 1 Then
+            If ratinglevel = 1 Then
                 titles.PictureBoxrate4.Image = My.Resources.images.onecornflower
             End If
-            If appratingnumber = 2 Then
+            If ratinglevel = 2 Then
                 titles.PictureBoxrate4.Image = My.Resources.images.twocornflower
             End If
-            If appratingnumber = 3 Then
+            If ratinglevel = 3 Then
                 titles.PictureBoxrate4.Image = My.Resources.images.threecornflower
             End If
-            If appratingnumber = 4 Then
+            If ratinglevel = 4 Then
                 titles.PictureBoxrate4.Image = My.Resources.images.fourcornflower
             End If
-            If appratingnumber = 5 Then
+            If ratinglevel = 5 Then
                 titles.PictureBoxrate4.Image = My.Resources.images.fivecornflower
             End If
             titles.LabelApp4.Visible = True
@@ -316,30 +316,30 @@ Public Class searchcab
             titles.LabelApp5.Text = dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Title") + " " + dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Version")
             titles.LabelDownload5.Text = dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Downloads").ToString + " Downloads"
 
-            apprate = CInt(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Rating"))
-            appratingnumber = CInt(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Ratingamnt"))
-            If apprate > 0 Then
-                appratingnumber = appratingnumber / apprate
+            ratingcount = CInt(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Rating"))
+            ratinglevel = CInt(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(dataaccess.p_apps).Item("Ratingamnt"))
+            If ratingcount > 0 Then
+                ratinglevel = ratinglevel / ratingcount
             Else
-                appratingnumber = 0
+                ratinglevel = 0
             End If
 
-            If appratingnumber = 0 Then
+            If ratinglevel = 0 Then
                 titles.PictureBoxrate5.Image = My.Resources.images.nonelightblue
             End If
-            If appratingnumber = 1 Then
+            If ratinglevel = 1 Then
                 titles.PictureBoxrate5.Image = My.Resources.images.onelightblue
             End If
-            If appratingnumber = 2 Then
+            If ratinglevel = 2 Then
                 titles.PictureBoxrate5.Image = My.Resources.images.twolightblue
             End If
-            If appratingnumber = 3 Then
+            If ratinglevel = 3 Then
                 titles.PictureBoxrate5.Image = My.Resources.images.threelightblue
             End If
-            If appratingnumber = 4 Then
+            If ratinglevel = 4 Then
                 titles.PictureBoxrate5.Image = My.Resources.images.fourlightblue
             End If
-            If appratingnumber = 5 Then
+            If ratinglevel = 5 Then
                 titles.PictureBoxrate5.Image = My.Resources.images.fivelightblue
             End If
             titles.LabelApp5.Visible = True

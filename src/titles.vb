@@ -424,33 +424,33 @@ Public Class titles
                 PictureBoxTitle1.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
                 ' Stars are the total in "Ratingamnt" divided by the count in "Rating". A row with
                 ' no ratings gets zero stars instead of dividing by zero.
-                Dim ra As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
-                Dim ra2 As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
-                If ra > 0 Then
+                Dim ratingcount As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
+                Dim ratinglevel As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
+                If ratingcount > 0 Then
                     ' The Double quotient is rounded half to even when stored in the Integer. For
                     ' example, 17 / 4 = 4.25 gives 4, and 9 / 2 = 4.5 also gives 4.
-                    ra2 = ra2 / ra
+                    ratinglevel = ratinglevel / ratingcount
                 Else
-                    ra2 = 0
+                    ratinglevel = 0
                 End If
                 ' Only values 0 to 5 pick an image. Any other result leaves the picture the slot
                 ' showed before.
-                If ra2 = 0 Then
+                If ratinglevel = 0 Then
                     PictureBoxrate1.Image = My.Resources.images.nonelightblue
                 End If
-                If ra2 = 1 Then
+                If ratinglevel = 1 Then
                     PictureBoxrate1.Image = My.Resources.images.onelightblue
                 End If
-                If ra2 = 2 Then
+                If ratinglevel = 2 Then
                     PictureBoxrate1.Image = My.Resources.images.twolightblue
                 End If
-                If ra2 = 3 Then
+                If ratinglevel = 3 Then
                     PictureBoxrate1.Image = My.Resources.images.threelightblue
                 End If
-                If ra2 = 4 Then
+                If ratinglevel = 4 Then
                     PictureBoxrate1.Image = My.Resources.images.fourlightblue
                 End If
-                If ra2 = 5 Then
+                If ratinglevel = 5 Then
                     PictureBoxrate1.Image = My.Resources.images.fivelightblue
                 End If
 
@@ -476,29 +476,29 @@ Public Class titles
                 LabelApp2.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Title") + " " + table_apps.Tables(tablename).Rows(p_apps).Item("Version")
                 LabelDownload2.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Downloads").ToString + " Downloads"
                 PictureBoxTitle2.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
-                Dim ra As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
-                Dim ra2 As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
-                If ra > 0 Then
-                    ra2 = ra2 / ra
+                Dim ratingcount As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
+                Dim ratinglevel As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
+                If ratingcount > 0 Then
+                    ratinglevel = ratinglevel / ratingcount
                 Else
-                    ra2 = 0
+                    ratinglevel = 0
                 End If
-                If ra2 = 0 Then
+                If ratinglevel = 0 Then
                     PictureBoxrate2.Image = My.Resources.images.nonecornflower
                 End If
-                If ra2 = 1 Then
+                If ratinglevel = 1 Then
                     PictureBoxrate2.Image = My.Resources.images.onecornflower
                 End If
-                If ra2 = 2 Then
+                If ratinglevel = 2 Then
                     PictureBoxrate2.Image = My.Resources.images.twocornflower
                 End If
-                If ra2 = 3 Then
+                If ratinglevel = 3 Then
                     PictureBoxrate2.Image = My.Resources.images.threecornflower
                 End If
-                If ra2 = 4 Then
+                If ratinglevel = 4 Then
                     PictureBoxrate2.Image = My.Resources.images.fourcornflower
                 End If
-                If ra2 = 5 Then
+                If ratinglevel = 5 Then
                     PictureBoxrate2.Image = My.Resources.images.fivecornflower
                 End If
                 LabelApp2.Visible = True
@@ -521,29 +521,29 @@ Public Class titles
                 LabelApp3.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Title") + " " + table_apps.Tables(tablename).Rows(p_apps).Item("Version")
                 LabelDownload3.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Downloads").ToString + " Downloads"
                 PictureBoxTitle3.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
-                Dim ra As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
-                Dim ra2 As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
-                If ra > 0 Then
-                    ra2 = ra2 / ra
+                Dim ratingcount As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
+                Dim ratinglevel As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
+                If ratingcount > 0 Then
+                    ratinglevel = ratinglevel / ratingcount
                 Else
-                    ra2 = 0
+                    ratinglevel = 0
                 End If
-                If ra2 = 0 Then
+                If ratinglevel = 0 Then
                     PictureBoxrate3.Image = My.Resources.images.nonelightblue
                 End If
-                If ra2 = 1 Then
+                If ratinglevel = 1 Then
                     PictureBoxrate3.Image = My.Resources.images.onelightblue
                 End If
-                If ra2 = 2 Then
+                If ratinglevel = 2 Then
                     PictureBoxrate3.Image = My.Resources.images.twolightblue
                 End If
-                If ra2 = 3 Then
+                If ratinglevel = 3 Then
                     PictureBoxrate3.Image = My.Resources.images.threelightblue
                 End If
-                If ra2 = 4 Then
+                If ratinglevel = 4 Then
                     PictureBoxrate3.Image = My.Resources.images.fourlightblue
                 End If
-                If ra2 = 5 Then
+                If ratinglevel = 5 Then
                     PictureBoxrate3.Image = My.Resources.images.fivelightblue
                 End If
                 LabelApp3.Visible = True
@@ -566,29 +566,29 @@ Public Class titles
                 LabelApp4.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Title") + " " + table_apps.Tables(tablename).Rows(p_apps).Item("Version")
                 LabelDownload4.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Downloads").ToString + " Downloads"
                 PictureBoxTitle4.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
-                Dim ra As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
-                Dim ra2 As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
-                If ra > 0 Then
-                    ra2 = ra2 / ra
+                Dim ratingcount As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
+                Dim ratinglevel As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
+                If ratingcount > 0 Then
+                    ratinglevel = ratinglevel / ratingcount
                 Else
-                    ra2 = 0
+                    ratinglevel = 0
                 End If
-                If ra2 = 0 Then
+                If ratinglevel = 0 Then
                     PictureBoxrate4.Image = My.Resources.images.nonecornflower
                 End If
-                If ra2 = 1 Then
+                If ratinglevel = 1 Then
                     PictureBoxrate4.Image = My.Resources.images.onecornflower
                 End If
-                If ra2 = 2 Then
+                If ratinglevel = 2 Then
                     PictureBoxrate4.Image = My.Resources.images.twocornflower
                 End If
-                If ra2 = 3 Then
+                If ratinglevel = 3 Then
                     PictureBoxrate4.Image = My.Resources.images.threecornflower
                 End If
-                If ra2 = 4 Then
+                If ratinglevel = 4 Then
                     PictureBoxrate4.Image = My.Resources.images.fourcornflower
                 End If
-                If ra2 = 5 Then
+                If ratinglevel = 5 Then
                     PictureBoxrate4.Image = My.Resources.images.fivecornflower
                 End If
                 LabelApp4.Visible = True
@@ -611,29 +611,29 @@ Public Class titles
                 LabelApp5.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Title") + " " + table_apps.Tables(tablename).Rows(p_apps).Item("Version")
                 LabelDownload5.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Downloads").ToString + " Downloads"
                 PictureBoxTitle5.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
-                Dim ra As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
-                Dim ra2 As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
-                If ra > 0 Then
-                    ra2 = ra2 / ra
+                Dim ratingcount As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
+                Dim ratinglevel As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
+                If ratingcount > 0 Then
+                    ratinglevel = ratinglevel / ratingcount
                 Else
-                    ra2 = 0
+                    ratinglevel = 0
                 End If
-                If ra2 = 0 Then
+                If ratinglevel = 0 Then
                     PictureBoxrate5.Image = My.Resources.images.nonelightblue
                 End If
-                If ra2 = 1 Then
+                If ratinglevel = 1 Then
                     PictureBoxrate5.Image = My.Resources.images.onelightblue
                 End If
-                If ra2 = 2 Then
+                If ratinglevel = 2 Then
                     PictureBoxrate5.Image = My.Resources.images.twolightblue
                 End If
-                If ra2 = 3 Then
+                If ratinglevel = 3 Then
                     PictureBoxrate5.Image = My.Resources.images.threelightblue
                 End If
-                If ra2 = 4 Then
+                If ratinglevel = 4 Then
                     PictureBoxrate5.Image = My.Resources.images.fourlightblue
                 End If
-                If ra2 = 5 Then
+                If ratinglevel = 5 Then
                     PictureBoxrate5.Image = My.Resources.images.fivelightblue
                 End If
                 LabelApp5.Visible = True
@@ -678,29 +678,29 @@ Public Class titles
                 ' Each filled slot downloads its application picture through loadimage, so a page
                 ' costs up to five fetches.
                 PictureBoxTitle1.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
-                Dim ra As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
-                Dim ra2 As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
-                If ra > 0 Then
-                    ra2 = ra2 / ra
+                Dim ratingcount As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
+                Dim ratinglevel As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
+                If ratingcount > 0 Then
+                    ratinglevel = ratinglevel / ratingcount
                 Else
-                    ra2 = 0
+                    ratinglevel = 0
                 End If
-                If ra2 = 0 Then
+                If ratinglevel = 0 Then
                     PictureBoxrate1.Image = My.Resources.images.nonelightblue
                 End If
-                If ra2 = 1 Then
+                If ratinglevel = 1 Then
                     PictureBoxrate1.Image = My.Resources.images.onelightblue
                 End If
-                If ra2 = 2 Then
+                If ratinglevel = 2 Then
                     PictureBoxrate1.Image = My.Resources.images.twolightblue
                 End If
-                If ra2 = 3 Then
+                If ratinglevel = 3 Then
                     PictureBoxrate1.Image = My.Resources.images.threelightblue
                 End If
-                If ra2 = 4 Then
+                If ratinglevel = 4 Then
                     PictureBoxrate1.Image = My.Resources.images.fourlightblue
                 End If
-                If ra2 = 5 Then
+                If ratinglevel = 5 Then
                     PictureBoxrate1.Image = My.Resources.images.fivelightblue
                 End If
 
@@ -723,29 +723,29 @@ Public Class titles
                 LabelApp2.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Title") + " " + table_apps.Tables(tablename).Rows(p_apps).Item("Version")
                 LabelDownload2.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Downloads").ToString + " Downloads"
                 PictureBoxTitle2.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
-                Dim ra As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
-                Dim ra2 As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
-                If ra > 0 Then
-                    ra2 = ra2 / ra
+                Dim ratingcount As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
+                Dim ratinglevel As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
+                If ratingcount > 0 Then
+                    ratinglevel = ratinglevel / ratingcount
                 Else
-                    ra2 = 0
+                    ratinglevel = 0
                 End If
-                If ra2 = 0 Then
+                If ratinglevel = 0 Then
                     PictureBoxrate2.Image = My.Resources.images.nonecornflower
                 End If
-                If ra2 = 1 Then
+                If ratinglevel = 1 Then
                     PictureBoxrate2.Image = My.Resources.images.onecornflower
                 End If
-                If ra2 = 2 Then
+                If ratinglevel = 2 Then
                     PictureBoxrate2.Image = My.Resources.images.twocornflower
                 End If
-                If ra2 = 3 Then
+                If ratinglevel = 3 Then
                     PictureBoxrate2.Image = My.Resources.images.threecornflower
                 End If
-                If ra2 = 4 Then
+                If ratinglevel = 4 Then
                     PictureBoxrate2.Image = My.Resources.images.fourcornflower
                 End If
-                If ra2 = 5 Then
+                If ratinglevel = 5 Then
                     PictureBoxrate2.Image = My.Resources.images.fivecornflower
                 End If
                 LabelApp2.Visible = True
@@ -768,29 +768,29 @@ Public Class titles
                 LabelApp3.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Title") + " " + table_apps.Tables(tablename).Rows(p_apps).Item("Version")
                 LabelDownload3.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Downloads").ToString + " Downloads"
                 PictureBoxTitle3.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
-                Dim ra As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
-                Dim ra2 As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
-                If ra > 0 Then
-                    ra2 = ra2 / ra
+                Dim ratingcount As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
+                Dim ratinglevel As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
+                If ratingcount > 0 Then
+                    ratinglevel = ratinglevel / ratingcount
                 Else
-                    ra2 = 0
+                    ratinglevel = 0
                 End If
-                If ra2 = 0 Then
+                If ratinglevel = 0 Then
                     PictureBoxrate3.Image = My.Resources.images.nonelightblue
                 End If
-                If ra2 = 1 Then
+                If ratinglevel = 1 Then
                     PictureBoxrate3.Image = My.Resources.images.onelightblue
                 End If
-                If ra2 = 2 Then
+                If ratinglevel = 2 Then
                     PictureBoxrate3.Image = My.Resources.images.twolightblue
                 End If
-                If ra2 = 3 Then
+                If ratinglevel = 3 Then
                     PictureBoxrate3.Image = My.Resources.images.threelightblue
                 End If
-                If ra2 = 4 Then
+                If ratinglevel = 4 Then
                     PictureBoxrate3.Image = My.Resources.images.fourlightblue
                 End If
-                If ra2 = 5 Then
+                If ratinglevel = 5 Then
                     PictureBoxrate3.Image = My.Resources.images.fivelightblue
                 End If
                 LabelApp3.Visible = True
@@ -813,29 +813,29 @@ Public Class titles
                 LabelApp4.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Title") + " " + table_apps.Tables(tablename).Rows(p_apps).Item("Version")
                 LabelDownload4.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Downloads").ToString + " Downloads"
                 PictureBoxTitle4.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
-                Dim ra As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
-                Dim ra2 As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
-                If ra > 0 Then
-                    ra2 = ra2 / ra
+                Dim ratingcount As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
+                Dim ratinglevel As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
+                If ratingcount > 0 Then
+                    ratinglevel = ratinglevel / ratingcount
                 Else
-                    ra2 = 0
+                    ratinglevel = 0
                 End If
-                If ra2 = 0 Then
+                If ratinglevel = 0 Then
                     PictureBoxrate4.Image = My.Resources.images.nonecornflower
                 End If
-                If ra2 = 1 Then
+                If ratinglevel = 1 Then
                     PictureBoxrate4.Image = My.Resources.images.onecornflower
                 End If
-                If ra2 = 2 Then
+                If ratinglevel = 2 Then
                     PictureBoxrate4.Image = My.Resources.images.twocornflower
                 End If
-                If ra2 = 3 Then
+                If ratinglevel = 3 Then
                     PictureBoxrate4.Image = My.Resources.images.threecornflower
                 End If
-                If ra2 = 4 Then
+                If ratinglevel = 4 Then
                     PictureBoxrate4.Image = My.Resources.images.fourcornflower
                 End If
-                If ra2 = 5 Then
+                If ratinglevel = 5 Then
                     PictureBoxrate4.Image = My.Resources.images.fivecornflower
                 End If
                 LabelApp4.Visible = True
@@ -858,29 +858,29 @@ Public Class titles
                 LabelApp5.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Title") + " " + table_apps.Tables(tablename).Rows(p_apps).Item("Version")
                 LabelDownload5.Text = table_apps.Tables(tablename).Rows(p_apps).Item("Downloads").ToString + " Downloads"
                 PictureBoxTitle5.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(p_apps).Item("Pic"))
-                Dim ra As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
-                Dim ra2 As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
-                If ra > 0 Then
-                    ra2 = ra2 / ra
+                Dim ratingcount As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Rating")
+                Dim ratinglevel As Integer = table_apps.Tables(tablename).Rows(p_apps).Item("Ratingamnt")
+                If ratingcount > 0 Then
+                    ratinglevel = ratinglevel / ratingcount
                 Else
-                    ra2 = 0
+                    ratinglevel = 0
                 End If
-                If ra2 = 0 Then
+                If ratinglevel = 0 Then
                     PictureBoxrate5.Image = My.Resources.images.nonelightblue
                 End If
-                If ra2 = 1 Then
+                If ratinglevel = 1 Then
                     PictureBoxrate5.Image = My.Resources.images.onelightblue
                 End If
-                If ra2 = 2 Then
+                If ratinglevel = 2 Then
                     PictureBoxrate5.Image = My.Resources.images.twolightblue
                 End If
-                If ra2 = 3 Then
+                If ratinglevel = 3 Then
                     PictureBoxrate5.Image = My.Resources.images.threelightblue
                 End If
-                If ra2 = 4 Then
+                If ratinglevel = 4 Then
                     PictureBoxrate5.Image = My.Resources.images.fourlightblue
                 End If
-                If ra2 = 5 Then
+                If ratinglevel = 5 Then
                     PictureBoxrate5.Image = My.Resources.images.fivelightblue
                 End If
                 LabelApp5.Visible = True
@@ -944,7 +944,7 @@ Public Class titles
                 ' For example, 3, 7, 5 becomes 7, 3, 5 and then 7, 5, 3 in the first pass, and the
                 ' second pass makes no swap, which ends the loop.
                 If table_apps.Tables(tablename).Rows(x).Item("Downloads") < table_apps.Tables(tablename).Rows(x + 1).Item("Downloads") Then
-                    ' Row values are swapped by copying ItemArray through the scratch row, because
+                    ' Row values are f by copying ItemArray through the scratch row, because
                     ' DataRow objects cannot simply be exchanged in the collection.
                     table_apps.Tables(tablename).Rows(temprow).ItemArray = table_apps.Tables(tablename).Rows(x).ItemArray
                     table_apps.Tables(tablename).Rows(x).ItemArray = table_apps.Tables(tablename).Rows(x + 1).ItemArray
