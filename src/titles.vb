@@ -24,7 +24,7 @@ Public Class titles
     ''' is split into five equal rows, and each row's icon, title, stars and download count are
     ''' placed from the row height.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub titles_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'initial settings
         WebBrowser1.Parent = Me
         WebBrowser1.Left = 0
@@ -65,26 +65,26 @@ Public Class titles
 
         ' Height of each of the five rows. For example, 210 / 5 = 42, so rows start
         ' at 0, 42, 84, 126 and 168. Any leftover pixels stay at the bottom of PanelMain.
-        Dim cheight As Integer = PanelMain.Height / 5
+        Dim rowheight As Integer = PanelMain.Height / 5
         Panel1.Left = 0
         Panel1.Top = 0
-        Panel1.Height = cheight
+        Panel1.Height = rowheight
 
         Panel2.Left = 0
-        Panel2.Top = Panel1.Top + cheight
-        Panel2.Height = cheight
+        Panel2.Top = Panel1.Top + rowheight
+        Panel2.Height = rowheight
 
         Panel3.Left = 0
-        Panel3.Top = Panel2.Top + cheight
-        Panel3.Height = cheight
+        Panel3.Top = Panel2.Top + rowheight
+        Panel3.Height = rowheight
 
         Panel4.Left = 0
-        Panel4.Top = Panel3.Top + cheight
-        Panel4.Height = cheight
+        Panel4.Top = Panel3.Top + rowheight
+        Panel4.Height = rowheight
 
         Panel5.Left = 0
-        Panel5.Top = Panel4.Top + cheight
-        Panel5.Height = cheight
+        Panel5.Top = Panel4.Top + rowheight
+        Panel5.Height = rowheight
 
         ' The tappable icon is a square half the row height, placed 5 pixels from the right edge
         ' and centred vertically. For a 43 row, 21.5 rounds half to even to 22, and its top is (43
@@ -934,9 +934,9 @@ Public Class titles
         ' so it stays outside the sorted range.
         table_apps.Tables(tablename).Rows.Add()
         Dim temprow As Integer = table_apps.Tables(tablename).Rows.Count - 1
-        Dim f As Boolean
+        Dim swapped As Boolean
         Do
-            f = False
+            swapped = False
             ' With n real rows the count is n + 1, so x runs from 0 to n - 2 and compares every
             ' adjacent pair of real rows, never touching the scratch row.
             For x As Integer = 0 To table_apps.Tables(tablename).Rows.Count - 3
@@ -944,15 +944,15 @@ Public Class titles
                 ' For example, 3, 7, 5 becomes 7, 3, 5 and then 7, 5, 3 in the first pass, and the
                 ' second pass makes no swap, which ends the loop.
                 If table_apps.Tables(tablename).Rows(x).Item("Downloads") < table_apps.Tables(tablename).Rows(x + 1).Item("Downloads") Then
-                    ' Row values are f by copying ItemArray through the scratch row, because
+                    ' Row values are swapped by copying ItemArray through the scratch row, because
                     ' DataRow objects cannot simply be exchanged in the collection.
                     table_apps.Tables(tablename).Rows(temprow).ItemArray = table_apps.Tables(tablename).Rows(x).ItemArray
                     table_apps.Tables(tablename).Rows(x).ItemArray = table_apps.Tables(tablename).Rows(x + 1).ItemArray
                     table_apps.Tables(tablename).Rows(x + 1).ItemArray = table_apps.Tables(tablename).Rows(temprow).ItemArray
-                    f = True
+                    swapped = True
                 End If
             Next
-        Loop Until f = False
+        Loop Until swapped = False
         ' The scratch row was added and never accepted, so Delete removes it from the table
         ' instead of leaving a deleted marker. The row count is restored.
         table_apps.Tables(tablename).Rows(temprow).Delete()
@@ -980,9 +980,9 @@ Public Class titles
         Me.Update()
         table_apps.Tables(tablename).Rows.Add()
         Dim temprow As Integer = table_apps.Tables(tablename).Rows.Count - 1
-        Dim f As Boolean
+        Dim swapped As Boolean
         Do
-            f = False
+            swapped = False
             For x As Integer = 0 To table_apps.Tables(tablename).Rows.Count - 3
                 ' The comparison is made on the column values as returned by the table, so the
                 ' result follows that column's data type.
@@ -990,10 +990,10 @@ Public Class titles
                     table_apps.Tables(tablename).Rows(temprow).ItemArray = table_apps.Tables(tablename).Rows(x).ItemArray
                     table_apps.Tables(tablename).Rows(x).ItemArray = table_apps.Tables(tablename).Rows(x + 1).ItemArray
                     table_apps.Tables(tablename).Rows(x + 1).ItemArray = table_apps.Tables(tablename).Rows(temprow).ItemArray
-                    f = True
+                    swapped = True
                 End If
             Next
-        Loop Until f = False
+        Loop Until swapped = False
         table_apps.Tables(tablename).Rows(temprow).Delete()
         LabelLoading.Visible = False
         LabelLoading.Text = "Loading ..."
@@ -1014,18 +1014,18 @@ Public Class titles
         Me.Update()
         table_apps.Tables(tablename).Rows.Add()
         Dim temprow As Integer = table_apps.Tables(tablename).Rows.Count - 1
-        Dim f As Boolean
+        Dim swapped As Boolean
         Do
-            f = False
+            swapped = False
             For x As Integer = 0 To table_apps.Tables(tablename).Rows.Count - 3
                 If table_apps.Tables(tablename).Rows(x).Item("Subdate") < table_apps.Tables(tablename).Rows(x + 1).Item("Subdate") Then
                     table_apps.Tables(tablename).Rows(temprow).ItemArray = table_apps.Tables(tablename).Rows(x).ItemArray
                     table_apps.Tables(tablename).Rows(x).ItemArray = table_apps.Tables(tablename).Rows(x + 1).ItemArray
                     table_apps.Tables(tablename).Rows(x + 1).ItemArray = table_apps.Tables(tablename).Rows(temprow).ItemArray
-                    f = True
+                    swapped = True
                 End If
             Next
-        Loop Until f = False
+        Loop Until swapped = False
         table_apps.Tables(tablename).Rows(temprow).Delete()
         LabelLoading.Visible = False
         LabelLoading.Text = "Loading ..."
@@ -1046,19 +1046,19 @@ Public Class titles
         Me.Update()
         table_apps.Tables(tablename).Rows.Add()
         Dim temprow As Integer = table_apps.Tables(tablename).Rows.Count - 1
-        Dim f As Boolean
+        Dim swapped As Boolean
         Do
-            f = False
+            swapped = False
             For x As Integer = 0 To table_apps.Tables(tablename).Rows.Count - 3
                 ' Greater-than here is the only difference from the "Latest" sort.
                 If table_apps.Tables(tablename).Rows(x).Item("Subdate") > table_apps.Tables(tablename).Rows(x + 1).Item("Subdate") Then
                     table_apps.Tables(tablename).Rows(temprow).ItemArray = table_apps.Tables(tablename).Rows(x).ItemArray
                     table_apps.Tables(tablename).Rows(x).ItemArray = table_apps.Tables(tablename).Rows(x + 1).ItemArray
                     table_apps.Tables(tablename).Rows(x + 1).ItemArray = table_apps.Tables(tablename).Rows(temprow).ItemArray
-                    f = True
+                    swapped = True
                 End If
             Next
-        Loop Until f = False
+        Loop Until swapped = False
         table_apps.Tables(tablename).Rows(temprow).Delete()
         LabelLoading.Visible = False
         LabelLoading.Text = "Loading ..."
