@@ -25,7 +25,6 @@ Partial Public Class cats
     ' panel, loading label and menus are put back first.
     If fill_apps(tablename) = False Then
       PanelMain.Left = 0
-      PanelMain.Left = 0
       PanelMain.Visible = True
       LabelLoading.Visible = False
       MenuItem1.Enabled = True

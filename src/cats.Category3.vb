@@ -29,7 +29,6 @@ Partial Public Class cats
         ' loading label and turn the menu back on.
         If fill_apps(tablename) = False Then
             PanelMain.Left = 0
-            PanelMain.Left = 0
             PanelMain.Visible = True
             LabelLoading.Visible = False
             MenuItem1.Enabled = True

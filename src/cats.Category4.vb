@@ -39,7 +39,6 @@ Partial Public Class cats
         ' not opened, and the panel, loading label and menus are put back as they were.
         If dataaccess.fill_apps(dataaccess.tablename) = False Then
             PanelMain.Left = 0
-            PanelMain.Left = 0
             PanelMain.Visible = True
             LabelLoading.Visible = False
             MenuItem1.Enabled = True

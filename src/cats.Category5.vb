@@ -31,7 +31,6 @@ Partial Public Class cats
 
         If getapps = False Then
             Me.PanelMain.Left = 0
-            Me.PanelMain.Left = 0
             Me.PanelMain.Visible = True
             LabelLoading.Visible = False
             Me.MenuItem1.Enabled = True

@@ -30,7 +30,6 @@ Partial Public Class cats
         ' the category page stays usable.
         If fill_apps(tablename) = False Then
             PanelMain.Left = 0
-            PanelMain.Left = 0
             PanelMain.Visible = True
             LabelLoading.Visible = False
             MenuItem1.Enabled = True

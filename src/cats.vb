@@ -184,7 +184,6 @@ Partial Public Class cats
         ' exits, before titles is filled or shown.
         If chk = False Then
             PanelMain.Left = 0
-            PanelMain.Left = 0
             PanelMain.Visible = True
             LabelLoading.Visible = False
             MenuItem1.Enabled = True

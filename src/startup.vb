@@ -14,7 +14,6 @@ Public Class startup
         LabelConnectStatus.Visible = True
         LabelConnectStatus.Text = "Testing for Internet"
         Me.Update()
-        Me.Update()
         Dim request As System.Net.HttpWebRequest = System.Net.HttpWebRequest.Create("http://www.vendor.example")
         request.Timeout = 20000
         Try

@@ -38,14 +38,14 @@ Public Class titles
         ' relation when it resizes the strip.
         ButtonMaxAD.Parent = Me
         ButtonMaxAD.Left = 0
-        ButtonMaxAD.Top = 0 + WebBrowser1.Height
+        ButtonMaxAD.Top = WebBrowser1.Height
         ButtonMaxAD.Width = Me.ClientSize.Width
 
         PanelMain.Width = Me.ClientSize.Width
         ' PanelMain takes all height left under the strip and button. With a 38-high strip and a
         ' 20-high button on a 268 form, that is 268 - 58 = 210.
         PanelMain.Height = Me.ClientSize.Height - (WebBrowser1.Height + ButtonMaxAD.Height)
-        PanelMain.Top = 0 + WebBrowser1.Height + ButtonMaxAD.Height
+        PanelMain.Top = WebBrowser1.Height + ButtonMaxAD.Height
         PanelMain.Left = 0
         Panel1.Width = PanelMain.Width
         Panel1.Parent = PanelMain
@@ -654,7 +654,6 @@ Public Class titles
             PanelMain.Visible = True
             LabelLoading.Visible = False
             Me.Update()
-            Me.Update()
         End If
     End Sub
 
@@ -900,7 +899,6 @@ Public Class titles
             PanelMain.Visible = True
             LabelLoading.Visible = False
             Me.Update()
-            Me.Update()
         Else
             MessageBox.Show("No more")
         End If
@@ -1142,7 +1140,7 @@ Public Class titles
             ' The strip takes everything but the button's height, and the button moves to the
             ' bottom edge. PanelMain is left in place underneath.
             WebBrowser1.Height = Me.ClientSize.Height - ButtonMaxAD.Height
-            ButtonMaxAD.Top = 0 + WebBrowser1.Height
+            ButtonMaxAD.Top = WebBrowser1.Height
             ButtonMaxAD.Text = "Minimize AD"
             Me.Update()
             ' Returning here is required. The text has just changed to "Minimize AD", so the next
@@ -1158,7 +1156,7 @@ Public Class titles
             ' Restores the same height the load handler gives the strip and moves the button back
             ' under it, so the layout again matches PanelMain's top.
             WebBrowser1.Height = Me.ClientSize.Height / 7
-            ButtonMaxAD.Top = 0 + WebBrowser1.Height
+            ButtonMaxAD.Top = WebBrowser1.Height
             ButtonMaxAD.Text = "Maximize AD"
             Me.Update()
             Return
