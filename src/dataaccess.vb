@@ -147,8 +147,8 @@ Module dataaccess
             ' The picture is copied out of the response's stream, which a Bitmap built on it needs
             ' open, and the response is closed on every path.
             Using response As System.Net.HttpWebResponse = DirectCast(request.GetResponse(), System.Net.HttpWebResponse)
-                Using myImageBackBit As New Bitmap(response.GetResponseStream())
-                    Return New Bitmap(myImageBackBit)
+                Using picture As New Bitmap(response.GetResponseStream())
+                    Return New Bitmap(picture)
                 End Using
             End Using
         Catch ex As System.Net.WebException
@@ -165,21 +165,19 @@ Module dataaccess
         Dim stream As System.IO.Stream
         Dim response As System.Net.HttpWebResponse
         Dim request As System.Net.HttpWebRequest = DirectCast(System.Net.WebRequest.Create(url), System.Net.HttpWebRequest)
-        Dim responsetest As String
+        Dim pagetext As String
         Try
             response = CType(request.GetResponse(), System.Net.HttpWebResponse)
             stream = response.GetResponseStream()
             Dim reader As New System.IO.StreamReader(stream, System.Text.Encoding.Default)
-            responsetest = reader.ReadToEnd()
+            pagetext = reader.ReadToEnd()
             response.Close()
             stream.Close()
-            Return responsetest
+            Return pagetext
         Catch ex As System.Net.WebException
-            responsetest = ""
-            Return responsetest
+            Return ""
         Catch ex As Exception
-            responsetest = ""
-            Return responsetest
+            Return ""
         End Try
     End Function
 End Module
