@@ -5,7 +5,7 @@ Public Class startup
     End Sub
 
     Private Sub PictureBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
-        Dim timeoutrequest As Integer
+        Dim loggedon As Integer
         Dim response As System.Net.HttpWebResponse
         Dim cmd As SqlClient.SqlCommand
         Dim dataR As SqlClient.SqlDataReader
@@ -22,14 +22,12 @@ Public Class startup
         Catch ex As System.Net.WebException
             If ex.Status = Net.WebExceptionStatus.ConnectFailure Then
                 MessageBox.Show("It appears you are not connected to the internet, check your settings and try again")
-                Dim errorimage As Bitmap = My.Resources.images.errorimage
                 LabelConnectStatus.Visible = False
                 PictureBox2.Enabled = True
                 Exit Sub
             End If
 
             MessageBox.Show("error : " & ex.Message & ", try again later")
-            Dim errorimage2 As Bitmap = My.Resources.images.errorimage
             LabelConnectStatus.Visible = False
             PictureBox2.Enabled = True
             Exit Sub
@@ -47,8 +45,8 @@ Public Class startup
         cmd.Connection = cabxpress
         dataR = cmd.ExecuteReader
         dataR.Read()
-        timeoutrequest = dataR.Item("Loggedon")
-        timeoutrequest = timeoutrequest + 1
+        loggedon = dataR.Item("Loggedon")
+        loggedon = loggedon + 1
         adsno = dataR.Item("Adamnt")
         adsrnd = dataR.Item("Adrnd")
         proopt = dataR.Item("Proopt")
@@ -59,7 +57,7 @@ Public Class startup
             Exit Sub
         End If
         dataR.Close()
-        logon_statement = "UPDATE Settings SET Loggedon='" & timeoutrequest.ToString & "'"
+        logon_statement = "UPDATE Settings SET Loggedon='" & loggedon.ToString & "'"
         cmd.CommandText = logon_statement
         cmd.ExecuteNonQuery()
         cmd.Dispose()
