@@ -54,18 +54,18 @@ Public Class titledisplay
         ReportApp.BringToFront()
     End Sub
 
-    Private Sub PictureBox1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
+    Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
         If dataaccess.fill_appcomments(CStr(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(rowno).Item("Title")), CStr(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(rowno).Item("Author"))) = False Then
             Exit Sub
         End If
-        Dim x As String = "<html><body>"
+        Dim html As String = "<html><body>"
         For i As Integer = 0 To dataaccess.table_appcomments.Tables("AppComments").Rows.Count - 1
-            x = x + HtmlText(dataaccess.table_appcomments.Tables("AppComments").Rows(i).Item("Subdate")) + "<br />"
-            x = x + HtmlText(dataaccess.table_appcomments.Tables("AppComments").Rows(i).Item("Comment")) + "<br />"
-            x = x + HtmlText(dataaccess.table_appcomments.Tables("AppComments").Rows(i).Item("Name")) + ", " + HtmlText(dataaccess.table_appcomments.Tables("AppComments").Rows(i).Item("City")) + "<br /><br />"
+            html = html + HtmlText(dataaccess.table_appcomments.Tables("AppComments").Rows(i).Item("Subdate")) + "<br />"
+            html = html + HtmlText(dataaccess.table_appcomments.Tables("AppComments").Rows(i).Item("Comment")) + "<br />"
+            html = html + HtmlText(dataaccess.table_appcomments.Tables("AppComments").Rows(i).Item("Name")) + ", " + HtmlText(dataaccess.table_appcomments.Tables("AppComments").Rows(i).Item("City")) + "<br /><br />"
         Next
-        x += "</body></html>"
-        appcomments.WebBrowser1.DocumentText = x
+        html += "</body></html>"
+        appcomments.WebBrowser1.DocumentText = html
         appcomments.Show()
         appcomments.BringToFront()
     End Sub
@@ -99,16 +99,15 @@ Public Class titledisplay
         Dim intratingamnt As Integer = CType(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(rowno).Item("Ratingamnt"), Integer)
         intrating = intrating + 1
         intratingamnt = intratingamnt + ComboBox1.Items(ComboBox1.SelectedIndex)
-        Dim myinsert As New SqlClient.SqlCommand
-        myinsert = dataaccess.cabxpress.CreateCommand()
-        Dim sq As String = "UPDATE MainApps SET Rating=@Rating,Ratingamnt=@Ratingamnt,Actualrating=@Actualrating WHERE Recno=@Recno "
-        myinsert.CommandText = sq
-        myinsert.Parameters.AddWithValue("@Rating", intrating.ToString)
-        myinsert.Parameters.AddWithValue("@Ratingamnt", intratingamnt.ToString)
-        myinsert.Parameters.AddWithValue("@Actualrating", intratingamnt / intrating)
-        myinsert.Parameters.AddWithValue("@Recno", dataaccess.table_apps.Tables(dataaccess.tablename).Rows(rowno).Item("Recno"))
+        Dim command As SqlClient.SqlCommand = dataaccess.cabxpress.CreateCommand()
+        Dim sqlquery As String = "UPDATE MainApps SET Rating=@Rating,Ratingamnt=@Ratingamnt,Actualrating=@Actualrating WHERE Recno=@Recno "
+        command.CommandText = sqlquery
+        command.Parameters.AddWithValue("@Rating", intrating.ToString)
+        command.Parameters.AddWithValue("@Ratingamnt", intratingamnt.ToString)
+        command.Parameters.AddWithValue("@Actualrating", intratingamnt / intrating)
+        command.Parameters.AddWithValue("@Recno", dataaccess.table_apps.Tables(dataaccess.tablename).Rows(rowno).Item("Recno"))
         Try
-            myinsert.ExecuteNonQuery()
+            command.ExecuteNonQuery()
         Catch ex2 As Net.WebException
             MessageBox.Show(ex2.ToString)
             Exit Sub
@@ -130,20 +129,19 @@ Public Class titledisplay
 
     Private Sub PictureBox4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox4.Click
         pageloader.WebBrowser1.DocumentText = "<html><body></body></html>"
-        Dim myinsert As New SqlClient.SqlCommand
-        myinsert = dataaccess.cabxpress.CreateCommand()
-        Dim sq As String = "UPDATE MainApps SET Downloads=@Downloads WHERE Recno=@Recno"
-        myinsert.CommandText = sq
-        myinsert.Parameters.AddWithValue("@Downloads", dataaccess.table_apps.Tables(dataaccess.tablename).Rows(rowno).Item("Downloads") + 1)
-        myinsert.Parameters.AddWithValue("@Recno", dataaccess.table_apps.Tables(dataaccess.tablename).Rows(rowno).Item("Recno"))
-        Dim x As String
+        Dim command As SqlClient.SqlCommand = dataaccess.cabxpress.CreateCommand()
+        Dim sqlquery As String = "UPDATE MainApps SET Downloads=@Downloads WHERE Recno=@Recno"
+        command.CommandText = sqlquery
+        command.Parameters.AddWithValue("@Downloads", dataaccess.table_apps.Tables(dataaccess.tablename).Rows(rowno).Item("Downloads") + 1)
+        command.Parameters.AddWithValue("@Recno", dataaccess.table_apps.Tables(dataaccess.tablename).Rows(rowno).Item("Recno"))
+        Dim cablink As String
         Try
-            myinsert.ExecuteNonQuery()
+            command.ExecuteNonQuery()
         Catch ex As Exception
 
         End Try
-        x = CStr(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(rowno).Item("Cablink"))
-        If x.Substring(0, 1) = "h" Or x.Substring(0, 1) = "w" Then
+        cablink = CStr(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(rowno).Item("Cablink"))
+        If cablink.Substring(0, 1) = "h" Or cablink.Substring(0, 1) = "w" Then
             pageloader.WebBrowser1.Url = New UriBuilder(CStr(dataaccess.table_apps.Tables(dataaccess.tablename).Rows(rowno).Item("Cablink"))).Uri
         Else
             pageloader.WebBrowser1.Url = New Uri(CStr(dataaccess.urlhead + dataaccess.table_apps.Tables(dataaccess.tablename).Rows(rowno).Item("Cablink")))
