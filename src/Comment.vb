@@ -16,9 +16,7 @@ Public Class Comment
     ''' typed text stays on the form for another try.
     ''' </summary>
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
-        'insert into append
-        Dim command As New SqlCommand
-        command = cabxpress.CreateCommand
+        Dim command As SqlCommand = cabxpress.CreateCommand
         Dim sqlquery = "INSERT INTO Comments (Email, Comment) VALUES (@Email, @Comment)"
         command.CommandText = sqlquery
         command.Parameters.AddWithValue("@Email", TextBox1.Text)

@@ -13,17 +13,14 @@ Public Class ReportApp
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         'Reporting an app
         'Set up the report to be submitted
-        Dim cm As New SqlCommand ' creates a command
+        Dim command As SqlCommand = dataaccess.cabxpress.CreateCommand ' sets up the ability to send SQL commands to the database
         Dim comments As String = ""
-        ' The new SqlCommand made above is replaced here, so the command uses whatever connection
-        ' dataaccess.cabxpress holds.
-        cm = dataaccess.cabxpress.CreateCommand ' sets up the ability to send SQL commands to the database 
         Dim query As String = "INSERT INTO Brokenlink (Title,Author,Comment) VALUES (@Title,@Author,@Comment)" 'SQL command to insert into table
-        cm.CommandText = query 'Defining what type of query it is      
+        command.CommandText = query 'Defining what type of query it is      
         ' titledisplay.rowno must point at the selected app's row in the current table, or the
         ' wrong app is reported.
-        cm.Parameters.AddWithValue("@Title", dataaccess.table_apps.Tables(dataaccess.tablename).Rows(titledisplay.rowno)("Title")) 'using parameters to prevent SQL injection
-        cm.Parameters.AddWithValue("@Author", dataaccess.table_apps.Tables(dataaccess.tablename).Rows(titledisplay.rowno)("Author")) 'using parameters to prevent SQL injection
+        command.Parameters.AddWithValue("@Title", dataaccess.table_apps.Tables(dataaccess.tablename).Rows(titledisplay.rowno)("Title")) 'using parameters to prevent SQL injection
+        command.Parameters.AddWithValue("@Author", dataaccess.table_apps.Tables(dataaccess.tablename).Rows(titledisplay.rowno)("Author")) 'using parameters to prevent SQL injection
         'Get what has been selected
         If CheckBox1.Checked Then
             ' Labels are appended in box order, each later one with a leading ", " that is
@@ -44,10 +41,10 @@ Public Class ReportApp
             MessageBox.Show("You have not selected anything", "", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             Exit Sub
         Else
-            cm.Parameters.AddWithValue("@Comment", comments)
+            command.Parameters.AddWithValue("@Comment", comments)
         End If
         Try
-            cm.ExecuteNonQuery() ' Command is executed
+            command.ExecuteNonQuery() ' Command is executed
 
         Catch ex As System.Net.WebException 'if network connection is not working display a message stating so
             MessageBox.Show(ex.ToString())

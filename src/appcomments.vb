@@ -64,35 +64,34 @@ Public Class appcomments
                     InputPanel1.Enabled = False
                     PanelComment.Visible = False
 
-                    Dim vInsertCommand As SqlCommand = New SqlCommand()
-                    vInsertCommand = cabxpress.CreateCommand
+                    Dim command As SqlCommand = cabxpress.CreateCommand
 
-                    Dim vCommand As String
+                    Dim sqlquery As String
 
                     ' The values are sent as parameters, so quotes typed by the user are stored as
                     ' text and are not read as SQL.
-                    vCommand = "INSERT INTO AppComments " _
+                    sqlquery = "INSERT INTO AppComments " _
                         + "(Appname, Comment, Subdate, Name, City, Author) " _
                         + "VALUES (@Appname, @Comment, @Subdate, @Name, @City, @Author)"
 
-                    vInsertCommand.CommandText = vCommand
+                    command.CommandText = sqlquery
 
 
                     ' Title and Author are taken from row titledisplay.rowno of the table named
                     ' tablename, so both must refer to the app being viewed.
-                    vInsertCommand.Parameters.AddWithValue("@Appname", table_apps.Tables(tablename).Rows(titledisplay.rowno).Item("Title"))
-                    vInsertCommand.Parameters.AddWithValue("@Comment", TextBoxComment.Text)
+                    command.Parameters.AddWithValue("@Appname", table_apps.Tables(tablename).Rows(titledisplay.rowno).Item("Title"))
+                    command.Parameters.AddWithValue("@Comment", TextBoxComment.Text)
                     ' Now.Date drops the time of day: a comment sent at 14:35 is stored with
                     ' midnight of that day.
-                    vInsertCommand.Parameters.AddWithValue("@Subdate", Now.Date)
-                    vInsertCommand.Parameters.AddWithValue("@Name", TextBoxName.Text)
-                    vInsertCommand.Parameters.AddWithValue("@City", TextBoxCity.Text)
-                    vInsertCommand.Parameters.AddWithValue("@Author", table_apps.Tables(tablename).Rows(titledisplay.rowno).Item("Author"))
+                    command.Parameters.AddWithValue("@Subdate", Now.Date)
+                    command.Parameters.AddWithValue("@Name", TextBoxName.Text)
+                    command.Parameters.AddWithValue("@City", TextBoxCity.Text)
+                    command.Parameters.AddWithValue("@Author", table_apps.Tables(tablename).Rows(titledisplay.rowno).Item("Author"))
 
                     ' Any failure shows the full exception text and leaves the method, so the
                     ' fields are not cleared.
                     Try
-                        vInsertCommand.ExecuteNonQuery()
+                        command.ExecuteNonQuery()
                     Catch webex As System.Net.WebException
                         MessageBox.Show(webex.ToString)
                         Exit Sub
