@@ -58,28 +58,28 @@ Public Class searchcab
         End If
 
         'Retrieves apps
-        Dim SearchNumber(4) As String
+        Dim sqlparts(4) As String
         ' The query is built from fixed pieces with no user text in them. The OR is in parentheses
         ' so that the Visible filter applies to both the title match and the description match.
-        SearchNumber(0) = "SELECT * FROM MainApps WHERE (Title LIKE "
-        SearchNumber(1) = "@search"
-        SearchNumber(2) = " OR Description LIKE "
-        SearchNumber(3) = "@search"
-        SearchNumber(4) = ") AND Visible='1'"
+        sqlparts(0) = "SELECT * FROM MainApps WHERE (Title LIKE "
+        sqlparts(1) = "@search"
+        sqlparts(2) = " OR Description LIKE "
+        sqlparts(3) = "@search"
+        sqlparts(4) = ") AND Visible='1'"
 
         ' Gives: SELECT * FROM MainApps WHERE (Title LIKE @search OR Description LIKE @search) AND
         ' Visible='1'.
-        Dim sqlcommand As String = String.Concat(SearchNumber(0), SearchNumber(1), SearchNumber(2), SearchNumber(3), SearchNumber(4))
+        Dim sqlquery As String = String.Concat(sqlparts(0), sqlparts(1), sqlparts(2), sqlparts(3), sqlparts(4))
 
-        Dim appsdatacom As New SqlClient.SqlDataAdapter(sqlcommand, dataaccess.cabxpress)
+        Dim adapter As New SqlClient.SqlDataAdapter(sqlquery, dataaccess.cabxpress)
         ' Both placeholders bind to this single parameter. The term is wrapped in % so it matches
         ' anywhere in the field, for example "chess" becomes "%chess%". Any % or _ the user types
         ' also acts as a LIKE wildcard.
-        appsdatacom.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@search", "%" & TextBox1.Text & "%"))
+        adapter.SelectCommand.Parameters.Add(New SqlClient.SqlParameter("@search", "%" & TextBox1.Text & "%"))
         Try
             ' Fill opens and closes the connection itself if it is closed, and creates the
             ' searchresults table on the first search.
-            appsdatacom.Fill(dataaccess.table_apps, "searchresults")
+            adapter.Fill(dataaccess.table_apps, "searchresults")
         Catch weberror As System.Net.WebException
             MessageBox.Show(weberror.ToString)
             Label3.Visible = False
@@ -94,8 +94,7 @@ Public Class searchcab
         ' it and try again.
         If dataaccess.table_apps.Tables(dataaccess.tablename).Rows.Count < 1 Then
             Label3.Visible = False
-            Dim DataAccessMessage_No_Result_For_Term As String = "No results for : "
-            MessageBox.Show(String.Concat(DataAccessMessage_No_Result_For_Term, TextBox1.Text), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(String.Concat("No results for : ", TextBox1.Text), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             TextBox1.Focus()
             Exit Sub
         End If
