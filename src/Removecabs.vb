@@ -69,32 +69,32 @@ Public Class Removecabs
             MenuItem1.Text = "Delete Selected"
         ElseIf MenuItem1.Text = "Delete Selected" Then
             Dim cancel As Boolean = False 'User decides to cancel
-            Dim counter1 As Integer = 0
+            Dim deleted As Integer = 0
             ' List item arraycounter matches cabfile(arraycounter) because the items were added in
             ' the same order as the paths.
             For arraycounter = 0 To ListView1.Items.Count - 1
                 If ListView1.Items.Item(arraycounter).Checked Then
                     'Deleting selected files from device.
                     Try
-                        ' counter1 ends up counting only successful deletes, since a failure takes
+                        ' deleted ends up counting only successful deletes, since a failure takes
                         ' the increment back and sets cancel, which skips the no-selection
                         ' message.
-                        counter1 = counter1 + 1
+                        deleted = deleted + 1
                         System.IO.File.Delete(cabfile(arraycounter))
                     Catch ex As Exception
                         MessageBox.Show("Error cannot delete file" & cabfile(arraycounter)) 'Information on what has happened
                         cancel = True
-                        counter1 = counter1 - 1
+                        deleted = deleted - 1
 
                     End Try
 
                 End If
             Next
-            If counter1 = 0 And Not cancel Then ' there was no files selected
+            If deleted = 0 And Not cancel Then ' there was no files selected
                 MessageBox.Show("You did not select any files to delete")
                 Exit Sub
             End If
-            MessageBox.Show(counter1.ToString + " " + "Cab files successfully removed from device")
+            MessageBox.Show(deleted.ToString + " " + "Cab files successfully removed from device")
             ListView1.Items.Clear()
             ' Resetting the array, counter and label makes the next press start a fresh search.
             ReDim cabfile(1)
@@ -104,7 +104,7 @@ Public Class Removecabs
         
     End Sub
     Function scanfiles(ByVal dirpath As String) As Boolean 'Searching the specified directory to look for certain files
-        Dim testcounter As Short = 0
+        Dim filesfound As Short = 0
 
         ' Only the given directory is read here; recursion into subdirectories comes from
         ' DirSearch.
@@ -114,10 +114,10 @@ Public Class Removecabs
             ' to 4 slots, keeping the earlier paths.
             cabfile(filecounter) = singlefile
             filecounter = filecounter + 1
-            testcounter = 1 'A file has been found
+            filesfound = 1 'A file has been found
             ReDim Preserve cabfile(filecounter) 'Create more room for files if they are found
         Next
-        If testcounter = 1 Then
+        If filesfound = 1 Then
             Return True 'Files were found
         End If
         Return False
