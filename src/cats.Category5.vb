@@ -27,9 +27,7 @@ Partial Public Class cats
             table_apps.Tables(tablename).Clear()
         End If
         ' The slots are filled only when fill_apps returns True.
-        Dim getapps As Boolean = fill_apps(tablename)
-
-        If getapps = False Then
+        If fill_apps(tablename) = False Then
             Me.PanelMain.Left = 0
             Me.PanelMain.Visible = True
             LabelLoading.Visible = False

@@ -61,12 +61,12 @@ Partial Public Class cats
         Dim ratingamnt As Integer
         ' Only rows whose Visible column is '1' are taken, newest subdate first, capped at ten;
         ' only the first five are ever displayed.
-        Dim sqlstr As String = "SELECT TOP 10 * FROM MainApps  WHERE Visible='1' ORDER by subdate DESC"
-        Dim adp As New SqlClient.SqlDataAdapter(sqlstr, cabxpress)
+        Dim sqlquery As String = "SELECT TOP 10 * FROM MainApps  WHERE Visible='1' ORDER by subdate DESC"
+        Dim adapter As New SqlClient.SqlDataAdapter(sqlquery, cabxpress)
         ' Fill opens and closes the connection itself when it is not already open, so no explicit
         ' Open or Close is needed here.
         Try
-            adp.Fill(table_apps, "New")
+            adapter.Fill(table_apps, "New")
 
         Catch ex As System.Net.WebException
             MessageBox.Show(ex.ToString)

@@ -179,10 +179,9 @@ Partial Public Class cats
         If table_apps.Tables.Contains(tablename) = True Then
             table_apps.Tables(tablename).Clear()
         End If
-        Dim chk As Boolean = fill_apps(tablename)
         ' If fill_apps returns False, the handler puts the panel, loading label and menus back and
         ' exits, before titles is filled or shown.
-        If chk = False Then
+        If fill_apps(tablename) = False Then
             PanelMain.Left = 0
             PanelMain.Visible = True
             LabelLoading.Visible = False
