@@ -1,4 +1,4 @@
-''' <summary>Jobs 10 to 17: an app's details and what the detail screen leads to.</summary>
+''' <summary>An app's details and what the detail screen leads to.</summary>
 <Collection("device")>
 Public Class DetailsTests
 

@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Jobs 18 to 24: the options screen and what it opens.</summary>
+''' <summary>The options screen and what it opens.</summary>
 <Collection("device")>
 Public Class OptionsTests
 

@@ -1,6 +1,6 @@
 Imports System.Text.RegularExpressions
 
-''' <summary>Jobs 1, 2, 3 and 25: the licence, connecting, paging categories and exiting.</summary>
+''' <summary>The licence, connecting, paging categories and exiting.</summary>
 <Collection("device")>
 Public Class StartupTests
 

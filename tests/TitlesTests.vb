@@ -1,4 +1,4 @@
-''' <summary>Jobs 4 to 9: the apps of a category, the latest apps, paging, sorting and adverts.</summary>
+''' <summary>The apps of a category, the latest apps, paging, sorting and adverts.</summary>
 <Collection("device")>
 Public Class TitlesTests
 
