@@ -291,8 +291,7 @@ Public Class titles
     End Sub
 
     ''' <summary>
-    ''' Same as the slot 1 handler, for the row recorded in titlearray(3). The size label is
-    ''' assigned twice with the same value.
+    ''' Same as the slot 1 handler, for the row recorded in titlearray(3).
     ''' </summary>
     Private Sub PictureBox3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox3.Click
         Me.Tag = ""
@@ -312,7 +311,6 @@ Public Class titles
         titledisplay.LinkLabelauthor.Text = table_apps.Tables(tablename).Rows(index).Item("Author")
         titledisplay.PictureBoxScr.Image = loadimage(urlhead + table_apps.Tables(tablename).Rows(index).Item("Pic"))
         titledisplay.LabelLicense.Text = table_apps.Tables(tablename).Rows(index).Item("License")
-        titledisplay.LabelSize.Text = table_apps.Tables(tablename).Rows(index).Item("Cabsize")
         titledisplay.LabelSize.Text = table_apps.Tables(tablename).Rows(index).Item("Cabsize")
         titledisplay.LabelPlatform.Text = table_apps.Tables(tablename).Rows(index).Item("Platform")
 
